@@ -4,6 +4,12 @@ Imports System.Windows.Forms
 
 Public Class LogFile
 
+    ''' <summary>
+    ''' Logs an error without a message box.
+    ''' </summary>
+    Public Shared Sub WriteLog(ByVal Location As String, ByVal LogText As String)
+        WriteLog(Location, LogText, True, False)
+    End Sub
 
     Public Shared Sub WriteLog(ByVal Location As String, ByVal LogText As String, ByVal IsError As Boolean, ByVal DisplayMessageBox As Boolean)
 

@@ -1,0 +1,19 @@
+Imports System.IO
+Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
+Imports Xunit
+
+<Collection("iPod")>
+Public Class LibraryTests
+
+    <Fact>
+    Public Sub NoteWrittenToIPodReadsBack()
+        Using ipod As New TestIPod
+            Note.TransferNoteToiPod(ipod.Drive, "Shopping", "milk<br>bread", "Lists")
+            Assert.True(Directory.Exists(Path.Combine(ipod.Root, "Notes", "Lists")))
+            Dim text As String = Note.GetEntireNoteText(ipod.Drive, "Lists", "Shopping.txt", False)
+            Assert.Contains("milk", text)
+            Assert.Contains("bread", text)
+        End Using
+    End Sub
+
+End Class
