@@ -16,4 +16,12 @@ Public Class LibraryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MissingNoteIsReported()
+        Using ipod As New TestIPod, d As New Dialogs
+            Assert.Equal("", Note.GetEntireNoteText(ipod.Drive, "Lists", "None.txt", False))
+            Assert.Contains("None.txt", d.Shown.Single())
+        End Using
+    End Sub
+
 End Class

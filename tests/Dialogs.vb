@@ -1,0 +1,58 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers the modal windows (dialogs and message boxes) that a job opens while a test drives
+''' it: each window that opens is handed, in order, to the next answer given, on the UI thread.
+''' A window with no answer left is closed, and every window's caption and text are kept.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+
+    Private ReadOnly answers As New Queue(Of Action(Of Form))
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private WithEvents timer As New Timer With {.Interval = 50}
+    Public ReadOnly Shown As New List(Of String)
+
+    Public Sub New(ParamArray answer() As Action(Of Form))
+        For Each a As Action(Of Form) In answer
+            answers.Enqueue(a)
+        Next
+        timer.Start()
+    End Sub
+
+    ''' <summary>The caption and text of a window: a message box's own text, or the form's.</summary>
+    Public Shared Function TextOf(ByVal f As Form) As String
+        Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return f.Text & ": " & If(fld Is Nothing, "", CStr(fld.GetValue(f)))
+    End Function
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Visible AndAlso f.Modal AndAlso seen.Add(f) Then
+                Shown.Add(TextOf(f))
+                If answers.Count > 0 Then
+                    answers.Dequeue()(f)
+                Else
+                    f.Close()
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Closes the window with the given result, as its OK or Cancel button would.</summary>
+    Public Shared Sub Close(ByVal f As Form, ByVal result As DialogResult)
+        f.DialogResult = result
+        f.Close()
+    End Sub
+
+    ''' <summary>The control of that name anywhere in the window.</summary>
+    Public Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Stop()
+        timer.Dispose()
+    End Sub
+End Class
