@@ -99,6 +99,9 @@ Partial Public Class MainForm
             'check for iPods
             splashScreen.Message = textRes.GetString("SPL_CHECK_FOR_IPODS")
             selectediPod = Nothing
+            CheckForiPods()
+            iPodJustMounted = iPodsConnected.Count > 0
+            SetupiPodList()
 
             'register for events about iPods connecting and disconnecting
             AddHandler Device.IPodConnected, AddressOf Device_IPodConnected
@@ -240,6 +243,51 @@ Partial Public Class MainForm
         Finally
             PlugIn_MessageStop()
             Focus()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads one plugin from its assembly, as SelectPlugin does, hands it the program's state and
+    ''' the selected iPod, wires its events to the progress window and lists it under the group
+    ''' button of its Category (one button per Category, in pnlPlugins).
+    ''' </summary>
+    Private Sub AddPlugin(ByVal AssemblyPath As String, ByVal ClassName As String)
+        Try
+            Dim p As Libraries.PluginLibrary.BasePlugin = CType(System.Reflection.Assembly.LoadFrom(AssemblyPath).CreateInstance(ClassName), Libraries.PluginLibrary.BasePlugin)
+            If Not PluginVersionCheck(p.ApplicationVersionRequired) Then Exit Sub
+            AddHandler p.ProgressStart, AddressOf PlugIn_ProgressStart
+            AddHandler p.ProgressUpdate, AddressOf PlugIn_ProgressUpdate
+            AddHandler p.ProgressStop, AddressOf PlugIn_ProgressStop
+            AddHandler p.MessageStart, AddressOf PlugIn_MessageStart
+            AddHandler p.MessageUpdate, AddressOf PlugIn_MessageUpdate
+            AddHandler p.MessageStop, AddressOf PlugIn_MessageStop
+            AddHandler p.DownloadStart, AddressOf PlugIn_DownloadStart
+            AddHandler p.DownloadUpdate, AddressOf PlugIn_DownloadUpdate
+            p.IsRegisteredVersion = AppMain.IsRegistered
+            p.IsTrialVersion = AppMain.IsTrial
+            p.IsBeta = AppMain.IsBeta
+            p.ShowPreview = Convert.ToBoolean(New Libraries.PluginLibrary.SettingsDB().GetSetting(Application.ProductName, "ShowPreview", Boolean.TrueString))
+            p.MainForm = Me
+            p.iPodMounted = iPodMounted
+            If iPodMounted Then
+                p.iPod = selectediPod.iPod
+                p.iPodName = selectediPod.Name
+                p.iPodDrive = selectediPod.iPod.FileSystem.DriveLetter
+                p.isTouch = selectediPod.isTouch
+            End If
+            plugins.Add(p)
+
+            For Each ctrl As Control In pnlPlugins.Controls
+                If TypeOf ctrl Is Button AndAlso ctrl.Text = p.Category Then Exit Sub
+            Next
+            Dim groupButton As New Button
+            groupButton.Text = p.Category
+            groupButton.Dock = DockStyle.Top
+            groupButton.TabIndex = pnlPlugins.Controls.Count
+            AddHandler groupButton.Click, AddressOf GroupButton_Click
+            pnlPlugins.Controls.Add(groupButton)
+        Catch ex As Exception
+            LogFile.WriteLog("AddPlugin", ex.Message)
         End Try
     End Sub
 
