@@ -4,12 +4,14 @@ Imports System.Reflection
 ''' Answers the modal windows (dialogs and message boxes) that a job opens while a test drives
 ''' it: each window that opens is handed, in order, to the next answer given, on the UI thread.
 ''' A window with no answer left is closed, and every window's caption and text are kept.
+''' When Dialogs are nested, the newest one answers until it is disposed.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
 
     Private ReadOnly answers As New Queue(Of Action(Of Form))
     Private ReadOnly seen As New HashSet(Of Form)
+    Private Shared ReadOnly active As New Stack(Of Dialogs)
     Private WithEvents timer As New Timer With {.Interval = 50}
     Public ReadOnly Shown As New List(Of String)
 
@@ -17,6 +19,7 @@ Public Class Dialogs
         For Each a As Action(Of Form) In answer
             answers.Enqueue(a)
         Next
+        active.Push(Me)
         timer.Start()
     End Sub
 
@@ -27,6 +30,7 @@ Public Class Dialogs
     End Function
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        If active.Peek() IsNot Me Then Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Visible AndAlso f.Modal AndAlso seen.Add(f) Then
                 Shown.Add(TextOf(f))
@@ -52,6 +56,7 @@ Public Class Dialogs
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If active.Peek() Is Me Then active.Pop()
         timer.Stop()
         timer.Dispose()
     End Sub

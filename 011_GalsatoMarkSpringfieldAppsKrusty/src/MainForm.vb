@@ -966,6 +966,15 @@ Partial Public Class MainForm
         CheckAutoSync()
     End Sub
 
+    ''' <summary>
+    ''' Notes a close through the window's close X (WM_SYSCOMMAND, SC_CLOSE), which the Closing
+    ''' handler tells apart from Exit.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H112 AndAlso (m.WParam.ToInt32() And &HFFF0) = &HF060 Then closeXClicked = True
+        MyBase.WndProc(m)
+    End Sub
+
     Private Sub MainForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Dim sDB As New Libraries.PluginLibrary.SettingsDB
         Try

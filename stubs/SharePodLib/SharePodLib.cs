@@ -108,10 +108,13 @@ namespace SharePodLib
             if (timer == null) timer = new Timer(_ => Poll(), null, 2000, 2000);
         }
 
+        /// <summary>Ends the notifications: the timer stops and the window's handlers are let go.</summary>
         public static void StopListeningForDeviceChanges()
         {
             if (timer != null) timer.Dispose();
             timer = null;
+            IPodConnected = null;
+            IPodDisconnected = null;
         }
 
         internal static void Poll()

@@ -1,0 +1,294 @@
+Imports System.IO
+Imports System.Reflection
+Imports Galsato.Mark.Springfield.Apps.Krusty
+Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
+Imports Xunit
+
+''' <summary>
+''' The program's own jobs, driven through MainForm as a user would: its menus, toolbar and
+''' dialogs, with FolderFile and TextLibrary as the loaded plugins.
+''' </summary>
+<Collection("iPod")>
+Public Class MainFormTests
+
+    Private Shared Function Member(Of T)(ByVal o As Object, ByVal name As String) As T
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim p As PropertyInfo = o.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(o, Nothing), T)
+        Return CType(o.GetType().GetField(name, flags).GetValue(o), T)
+    End Function
+
+    Private Shared Function Invoke(ByVal o As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, args.Select(Function(a) a.GetType()).ToArray(), Nothing).Invoke(o, args)
+    End Function
+
+    Private Shared Sub Click(ByVal main As MainForm, ByVal item As String)
+        Member(Of ToolStripItem)(main, item).PerformClick()
+    End Sub
+
+    Private Shared Function Plugins(ByVal main As MainForm) As List(Of String)
+        Return Member(Of ArrayList)(main, "plugins").Cast(Of BasePlugin).Select(Function(p) p.Name).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Starts the main window as AppMain does, in the trial, with only these plugins loaded, runs
+    ''' the job and closes the window.
+    ''' </summary>
+    Private Shared Sub Run(ByVal job As Action(Of MainForm), ParamArray loaded() As String)
+        Dim table As New Plugin
+        For Each row As DataRow In table.GetPluginTable().Rows
+            table.UpdatePluginLoadStatus(CStr(row("name")), loaded.Contains(CStr(row("name"))))
+        Next
+        AppMain.IsTrial = True
+        Using main As New MainForm
+            main.Show()
+            Application.DoEvents()
+            Try
+                job(main)
+            Finally
+                main.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTrialAndListsPluginsByGroup()
+        Using ipod As New TestIPod
+            Dim licence As String = ""
+            Using d As New Dialogs(Sub(f)
+                                       licence = Dialogs.Find(Of Label)(f, "lblMessage").Text
+                                       Dialogs.Find(Of Button)(f, "btnClose").PerformClick()
+                                   End Sub)
+                Run(Sub(main)
+                        Assert.Contains("trial", licence)
+                        Assert.Equal(New String() {"FolderFile", "TextLibrary"}, Plugins(main).OrderBy(Function(n) n).ToArray())
+                        Dim groups As List(Of String) = Member(Of Panel)(main, "pnlPlugins").Controls.OfType(Of Button).Select(Function(b) b.Text).ToList()
+                        Assert.Equal(groups.Distinct().Count(), groups.Count)
+                        Assert.NotEmpty(Member(Of ListView)(main, "lvwPlugins").Items)
+                        Assert.Equal(Path.GetFileName(ipod.Root.TrimEnd(Path.DirectorySeparatorChar)), Member(Of ToolStripComboBox)(main, "tcbiPod").Text)
+                    End Sub, "FolderFile", "TextLibrary")
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceKeyIsRefusedAndTrialGoesOn()
+        Using d As New Dialogs
+            AppMain.IsTrial = True
+            Using reg As New License
+                reg.Show()
+                Dialogs.Find(Of MaskedTextBox)(reg, "mtbLicenseKey").Text = "ABCDE12345FGHIJ67890"
+                Dialogs.Find(Of Button)(reg, "btnRegister").PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains("could not be registered", d.Shown.Single())
+            Assert.False(AppMain.IsRegistered)
+            Assert.True(AppMain.IsTrial)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithoutIPodTheIPodJobsAreOff()
+        Using ipod As New TestIPod, d As New Dialogs
+            File.Delete(Environment.GetEnvironmentVariable("SHAREPOD_IPODS"))
+            Run(Sub(main)
+                    Assert.Equal("iPod could not be located", Member(Of StatusBarPanel)(main, "sbpSync").Text)
+                    Assert.False(Member(Of ToolStrip)(main, "tstMain").Enabled)
+                    Assert.False(Member(Of ToolStripMenuItem)(main, "SyncAllToolStripMenuItem").Enabled)
+                End Sub, "FolderFile")
+            File.WriteAllText(Environment.GetEnvironmentVariable("SHAREPOD_IPODS"), ipod.Root)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectPluginsUntickedOneIsGoneAfterReload()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Using d2 As New Dialogs(Sub(f)
+                                                For Each li As ListViewItem In Dialogs.Find(Of ListView)(f, "lvwPlugins").Items
+                                                    li.Checked = li.SubItems(1).Text = "FolderFile"
+                                                Next
+                                                Dialogs.Find(Of Button)(f, "btnOK").PerformClick()
+                                            End Sub)
+                        Click(main, "SelectPluginsToolStripMenuItem")
+                    End Using
+                    Assert.Equal(New String() {"FolderFile"}, Plugins(main).ToArray())
+                End Sub, "FolderFile", "TextLibrary")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SyncAllRecordsAndShowsLastSync()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Assert.Contains("Never", Member(Of StatusBarPanel)(main, "sbpSync").Text)
+                    Click(main, "SyncAllToolStripMenuItem")
+                    Dim lastSync As String = New SettingsDB().GetSetting(Application.ProductName, "LastSync " & Member(Of ToolStripComboBox)(main, "tcbiPod").Text, "")
+                    Assert.NotEqual("", lastSync)
+                    Assert.Contains(lastSync, Member(Of StatusBarPanel)(main, "sbpSync").Text)
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScheduledSyncFromPreferencesRunsWhenDue()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim tomorrow As String = Date.Now.AddDays(1).DayOfWeek.ToString.Substring(0, 3)
+            Run(Sub(main)
+                    Using d2 As New Dialogs(Sub(f)
+                                                Dialogs.Find(Of CheckBox)(f, "chkSync" & tomorrow).Checked = True
+                                                Dialogs.Find(Of Button)(f, "btnOK").PerformClick()
+                                            End Sub)
+                        Click(main, "PreferencesToolStripMenuItem")
+                    End Using
+                    Assert.StartsWith("Next sync:", Member(Of StatusBarPanel)(main, "sbpNextSync").Text)
+                    ' The timer finds the sync due once its time has passed.
+                    main.GetType().GetField("nextAutoSync", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(main, Date.Now.AddMinutes(-1))
+                    Invoke(main, "CheckAutoSync")
+                    Assert.NotEqual("", New SettingsDB().GetSetting(Application.ProductName, "LastSync " & Member(Of ToolStripComboBox)(main, "tcbiPod").Text, ""))
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAllDataEmptiesThePluginsFolders()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim files As String = Path.Combine(ipod.Root, Application.ProductName & " Files")
+            Directory.CreateDirectory(files)
+            File.WriteAllText(Path.Combine(files, "a.txt"), "a")
+            Run(Sub(main)
+                    Using d2 As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.Yes))
+                        Click(main, "RemoveAllDataFromIPodToolStripMenuItem")
+                    End Using
+                    Assert.False(Directory.Exists(files))
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EjectDisconnectsTheIPod()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Click(main, "EjectIPodToolStripMenuItem")
+                    Application.DoEvents()
+                    Assert.Equal("", File.ReadAllText(Environment.GetEnvironmentVariable("SHAREPOD_IPODS")).Trim())
+                    Assert.Equal(0, Member(Of ToolStripComboBox)(main, "tcbiPod").Items.Count)
+                    Assert.False(Member(Of ToolStripMenuItem)(main, "EjectIPodToolStripMenuItem").Enabled)
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PluginSettingsShowsAndSavesEachControl()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Dim shown As Integer = 0
+                    Using d2 As New Dialogs(Sub(f)
+                                                Dim panel As Panel = Dialogs.Find(Of Panel)(f, "pnlSettings")
+                                                shown = panel.Controls.Count
+                                                panel.Controls(0).Controls.OfType(Of CheckBox).First().Checked = True
+                                                Dialogs.Find(Of Button)(f, "btnOK").PerformClick()
+                                            End Sub)
+                        Click(main, "PluginSettingsToolStripMenuItem")
+                    End Using
+                    Assert.Equal(1, shown)
+                    Assert.Equal("True", New SettingsDB().GetSetting("FolderFile", "RemoveMissingFiles", "false"))
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesAreSavedReadBackAndProxyUsed()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Using d2 As New Dialogs(Sub(f)
+                                                Dialogs.Find(Of CheckBox)(f, "chkProxy").Checked = True
+                                                Dialogs.Find(Of TextBox)(f, "txtAddress").Text = "127.0.0.1"
+                                                Dialogs.Find(Of TextBox)(f, "txtPort").Text = "8765"
+                                                Dialogs.Find(Of RadioButton)(f, "radNotesContacts").Checked = True
+                                                Dialogs.Find(Of Button)(f, "btnOK").PerformClick()
+                                            End Sub)
+                        Click(main, "PreferencesToolStripMenuItem")
+                    End Using
+                    Dim proxyOn As Boolean, contacts As Boolean
+                    Using d3 As New Dialogs(Sub(f)
+                                                proxyOn = Dialogs.Find(Of CheckBox)(f, "chkProxy").Checked
+                                                contacts = Dialogs.Find(Of RadioButton)(f, "radNotesContacts").Checked
+                                                Dialogs.Find(Of Button)(f, "btnCancel").PerformClick()
+                                            End Sub)
+                        Click(main, "PreferencesToolStripMenuItem")
+                    End Using
+                    Assert.True(proxyOn)
+                    Assert.True(contacts)
+                    Assert.Equal("C", New SettingsDB().GetSetting("Notes Library", "NoteLocation", "N"))
+                    Internet.SetupProxy()
+                    Assert.Equal("http://127.0.0.1:8765/", CType(Net.WebRequest.DefaultWebProxy, Net.WebProxy).Address.ToString())
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CloseXWithScheduleGoesToTrayWithMessage()
+        Using ipod As New TestIPod, d As New Dialogs
+            Call New SettingsDB().SetSetting(Application.ProductName, "SyncOnDock", "true")
+            Run(Sub(main)
+                    ' The close X sends SC_CLOSE, then closes the window.
+                    Dim m As Message = Message.Create(main.Handle, &H112, New IntPtr(&HF060), IntPtr.Zero)
+                    main.GetType().GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, New Object() {m})
+                    Dim shown As String = ""
+                    Using d2 As New Dialogs(Sub(f)
+                                                shown = f.GetType().Name
+                                                f.Close()
+                                            End Sub)
+                        main.Close()
+                    End Using
+                    Assert.Equal("TrayMessage", shown)
+                    Assert.False(main.Visible)
+                    Assert.True(Member(Of NotifyIcon)(main, "notifyIcon").Visible)
+                    Call New SettingsDB().SetSetting(Application.ProductName, "SyncOnDock", "false")
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProgressWindowCancelReachesThePlugin()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Invoke(main, "PlugIn_MessageStart", "Working", "Please wait", True)
+                    Dim window As Form = Member(Of Form)(main, "myMessageWindow")
+                    Assert.True(Dialogs.Find(Of Button)(window, "btnCancel").Visible)
+                    Dialogs.Find(Of Button)(window, "btnCancel").PerformClick()
+                    Assert.True(Member(Of BasePlugin)(main, "currentPlugin").ProgressCancelled)
+                    Invoke(main, "PlugIn_MessageStop")
+                    Assert.Null(Member(Of Form)(main, "myMessageWindow"))
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsProductAndVersion()
+        Using about As New About
+            about.Show()
+            Assert.Contains(Application.ProductVersion, Dialogs.Find(Of Label)(about, "lblVersion").Text)
+            Assert.Contains(Application.ProductName, Dialogs.Find(Of LinkLabel)(about, "lnkWeb").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SupportCopyOfTheIPodDatabaseInflatesToIt()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim db As String = Path.Combine(ipod.Root, "iPod_Control", "iTunes", "iTunesDB")
+            File.WriteAllBytes(db, Enumerable.Range(0, 5000).Select(Function(i) CByte(i Mod 7)).ToArray())
+            Run(Sub(main)
+                    Click(main, "MakeCopyOfIPodiPhoneDatabaseToSendToSupportToolStripMenuItem")
+                    Dim bytes As Byte() = File.ReadAllBytes(Path.Combine(Application.UserAppDataPath, "iTunesDB_copy.zlib"))
+                    Using z As New IO.Compression.DeflateStream(New MemoryStream(bytes, 2, bytes.Length - 2), IO.Compression.CompressionMode.Decompress), out As New MemoryStream
+                        z.CopyTo(out)
+                        Assert.Equal(File.ReadAllBytes(db), out.ToArray())
+                    End Using
+                    Assert.Contains("iTunesDB_copy.zlib", d.Shown.Last())
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+End Class
