@@ -245,6 +245,10 @@ Public Class MainFormTests
                     Assert.Equal("TrayMessage", shown)
                     Assert.False(main.Visible)
                     Assert.True(Member(Of NotifyIcon)(main, "notifyIcon").Visible)
+                    Member(Of MenuItem)(main, "mnuNotifySyncAll").PerformClick()
+                    Assert.NotEqual("", New SettingsDB().GetSetting(Application.ProductName, "LastSync " & Member(Of ToolStripComboBox)(main, "tcbiPod").Text, ""))
+                    Member(Of MenuItem)(main, "mnuNotifyOpen").PerformClick()
+                    Assert.True(main.Visible)
                     Call New SettingsDB().SetSetting(Application.ProductName, "SyncOnDock", "false")
                 End Sub, "FolderFile")
         End Using
