@@ -486,7 +486,7 @@ Partial Public Class WeatherChannel
                         End If
                     Else
                         'display invalid message
-                        MessageBox.Show(String.Format(textRes.GetString("ERR_FORECAST_NA"), Me.Location), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MessageBox.Show(String.Format(textRes.GetString("ERR_FORECAST_NA"), Description), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                     End If
                 Else

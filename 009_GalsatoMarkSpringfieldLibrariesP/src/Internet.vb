@@ -169,6 +169,7 @@ Public Class Internet
             Dim reader As New StreamReader(dataStream, System.Text.Encoding.UTF8)
             ' Read the content as string
             Dim Html As String = reader.ReadToEnd()
+            reader.Close()
             ' The comparison below is case-sensitive, so a page declaring "utf-8" in lower
             ' case is still fetched a second time.
             Dim WebCharSet As String = "UTF-8"
@@ -213,6 +214,7 @@ Public Class Internet
                 ' empty string.
                 reader = New StreamReader(dataStream, System.Text.Encoding.GetEncoding(WebCharSet))
                 Html = reader.ReadToEnd()
+                reader.Close()
             End If
 
             Return Html
@@ -279,6 +281,7 @@ Public Class Internet
 
             ' Read the data in Text
             Dim data As String = reader.ReadToEnd()
+            reader.Close()
 
             downloadData = data
 
