@@ -115,7 +115,7 @@ Public Class Horoscope
 
         Try
             OnProgressStart(textRes.GetString("MSG_SYNCING"), "", 0, nNumSigns, nCount, True)
-            Note.DeleteNoteDirectory(Me.iPodDrive, "Horoscopes")
+            If Not Preview Then Note.DeleteNoteDirectory(Me.iPodDrive, "Horoscopes")
 
             Dim dsSigns As DataSet
             If Preview Then
