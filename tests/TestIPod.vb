@@ -18,9 +18,10 @@ Public Class TestIPod
         File.WriteAllText(Environment.GetEnvironmentVariable("SHAREPOD_IPODS"), Root)
     End Sub
 
+    ''' <summary>The drive as the SharePodLib stand-in gives it to the program.</summary>
     Public ReadOnly Property Drive() As String
         Get
-            Return Root
+            Return Root.TrimEnd(Path.DirectorySeparatorChar) & "\"
         End Get
     End Property
 

@@ -349,7 +349,7 @@ Public Class FolderFile
                 If ProgressCancelled = False Then
                     'Get the filename
                     Dim pos As Integer = filePath.LastIndexOf("\")
-                    Dim filename As String = filePath.Substring(pos + 1)
+                    Dim filename As String = Path.GetFileName(filePath)
                     'Get the path to copy (from the intialDirectory)
                     Dim destFolder As String = "\"
                     pos = InitialDirectory.Length
@@ -389,7 +389,7 @@ Public Class FolderFile
                 Dim iEnum As IEnumerator
                 Dim dir As String
                 For Each dir In Directory.GetDirectories(DirPath)
-                    Dim dtFolder As DataTable = GetDirectoryFilesToCopy(FolderFileDescription, dir, InitialDirectory, Recursive, DestinationFolder)
+                    Dim dtFolder As DataTable = GetDirectoryFilesToCopy(FolderFileDescription, DirPath & "\" & Path.GetFileName(dir), InitialDirectory, Recursive, DestinationFolder)
 
                     iEnum = dtFolder.Rows.GetEnumerator()
                     Do While iEnum.MoveNext()
@@ -432,7 +432,7 @@ Public Class FolderFile
                     ' Single quotes are doubled for the filter literal, e.g. O'Brien.mp3 becomes
                     ' 'O''Brien.mp3'. Select compares case-insensitively unless the table's
                     ' CaseSensitive is set.
-                    deleteFile = (FilesCopied.Tables(0).Select("destinationpath = '" & fileName.Replace("'", "''") & "'").GetLength(0) = 0)
+                    deleteFile = (FilesCopied.Tables(0).Select("destinationpath = '" & (DirectoryName & "\" & Path.GetFileName(fileName)).Replace("'", "''") & "'").GetLength(0) = 0)
                 End If
 
                 If deleteFile Then
@@ -446,7 +446,7 @@ Public Class FolderFile
 
             Dim dir As String
             For Each dir In Directory.GetDirectories(DirectoryName)
-                CleanDirectory(dir, FilesCopied)
+                CleanDirectory(DirectoryName & "\" & Path.GetFileName(dir), FilesCopied)
 
                 'Delete the folder if there's nothing left
                 If Directory.GetFileSystemEntries(dir).GetLength(0) = 0 Then
@@ -653,7 +653,7 @@ Public Class FolderFile
             allFilesToCopy = New DataSet
 
             Dim ienum2 As IEnumerator
-            OnProgressStart(textRes.GetString("MSG_SYNCHRONIZING"), textRes.GetString("MSG_SYNC_FILES"), 0, currentFile, 0, True)
+            OnProgressStart(textRes.GetString("MSG_SYNCHRONIZING"), textRes.GetString("MSG_SYNC_FILES"), 0, totalFiles, 0, True)
 
             ienum2 = ds.Tables(0).Rows.GetEnumerator()
             Dim dr As DataRow

@@ -502,7 +502,7 @@ Public Class Note
 
 
 
-        If IncludeAppFolder Then
+        If IncludeAppFolder OrElse NotesAsContacts Then
             sPath = iPodDriveLetter & sNoteLib & Application.ProductName & "\" & NoteDir
         Else
             sPath = iPodDriveLetter & sNoteLib & NoteDir
@@ -518,7 +518,7 @@ Public Class Note
                 Dim iIndex As Integer = sDir.LastIndexOf("\")
                 Dim sFolderName As String
                 If iIndex > -1 Then
-                    sFolderName = sDir.Substring(iIndex + 1)
+                    sFolderName = Path.GetFileName(sDir)
                 Else
                     sFolderName = sDir
                 End If
@@ -573,7 +573,7 @@ Public Class Note
                     Try
                         If sProdLine = "PRODID:" & Application.ProductName Then
                             Dim iIndex As Integer = sF.LastIndexOf("\")
-                            sFile = sF.Substring(iIndex + 1)
+                            sFile = Path.GetFileName(sF)
                             sProdLine = cSR.ReadLine
 
                             If sProdLine.StartsWith("FN:") Then
@@ -623,7 +623,7 @@ Public Class Note
                     ' GetEntireNoteText and DeleteNoteFromiPod expect for a paged note.
                     iIndex = sD.LastIndexOf("\")
                     If iIndex > -1 Then
-                        sTitle = sD.Substring(iIndex + 1)
+                        sTitle = Path.GetFileName(sD)
                     Else
                         sTitle = sD
                     End If
@@ -651,7 +651,7 @@ Public Class Note
                     cSR.Close()
                     iIndex = sF.LastIndexOf("\")
                     If iIndex > -1 Then
-                        sTitle = sF.Substring(iIndex + 1)
+                        sTitle = Path.GetFileName(sF)
                     Else
                         sTitle = sF
                     End If

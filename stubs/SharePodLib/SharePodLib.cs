@@ -43,14 +43,23 @@ namespace SharePodLib
 
     public class IPodFileSystem
     {
-        internal IPodFileSystem(string root) { DriveLetter = root; }
+        internal readonly string Root;
 
-        /// <summary>The iPod's root folder, ending with a separator.</summary>
+        internal IPodFileSystem(string root)
+        {
+            Root = root;
+            DriveLetter = root.TrimEnd(Path.DirectorySeparatorChar) + "\\";
+        }
+
+        /// <summary>
+        /// The iPod's root folder, ending with a backslash as a drive such as E:\ does, which
+        /// the callers join paths to (Mono's MONO_IOMAP=all maps the backslashes).
+        /// </summary>
         public string DriveLetter { get; private set; }
 
         public string ITunesFolderPath
         {
-            get { return Path.Combine(DriveLetter, "iPod_Control", "iTunes"); }
+            get { return Path.Combine(Root, "iPod_Control", "iTunes"); }
         }
 
         public bool FileExists(string path) { return File.Exists(path); }
@@ -84,7 +93,7 @@ namespace SharePodLib
         {
             string list = SharePodLib.ListFile;
             if (!File.Exists(list)) return;
-            string me = FileSystem.DriveLetter.TrimEnd(Path.DirectorySeparatorChar);
+            string me = FileSystem.Root.TrimEnd(Path.DirectorySeparatorChar);
             File.WriteAllLines(list, File.ReadAllLines(list).Where(l => l.Trim().Length == 0 ||
                 !Directory.Exists(l.Trim()) || Path.GetFullPath(l.Trim()).TrimEnd(Path.DirectorySeparatorChar) != me));
             Device.Poll();
