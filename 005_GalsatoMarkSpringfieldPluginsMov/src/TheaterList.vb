@@ -92,7 +92,7 @@ Public Class TheaterList
                                         valueEndIndex = value.LastIndexOf("_")
                                         theaterId = value.Substring(valueEndIndex + 1, valueStartIndex - valueEndIndex - 1)
 
-                                        valueStartIndex = html.IndexOf(">", valueStartIndex)
+                                        valueStartIndex = html.IndexOf(">", index)
                                         valueEndIndex = html.IndexOf("</option>", valueStartIndex)
                                         theaterName = html.Substring(valueStartIndex + 1, valueEndIndex - valueStartIndex - 1)
 

@@ -26,9 +26,9 @@ MOVIES = [
 THEATERS = {
     "627": [("aaspr", "Springfield Cinema 8", "2500 Wabash Ave, Springfield, IL 62704", [0, 1, 2, 3]),
             ("aasdt", "Downtown Twin Springfield", "210 S 5th St, Springfield, IL 62701", [4, 5])],
-    "606": [("aachi", "Chicago Loop Theatre", "22 W Monroe St, Chicago, IL 60603", [0, 2, 5]),
-            ("aacnv", "Navy Pier Screens", "600 E Grand Ave, Chicago, IL 60611", [1, 3]),
-            ("aacwr", "Wrigleyville Picture House", "3600 N Clark St, Chicago, IL 60613", [2, 4])],
+    "606": [("aacmb", "Music Box", "3733 N Southport Ave, Chicago, IL 60613", [2, 4]),
+            ("aachi", "Chicago Loop Theatre", "22 W Monroe St, Chicago, IL 60603", [0, 2, 5]),
+            ("aacnv", "Navy Pier Screens", "600 E Grand Ave, Chicago, IL 60611", [1, 3])],
     "100": [("aanyc", "Chelsea Cinemas 9", "260 W 23rd St, New York, NY 10011", [0, 1, 2, 3, 4, 5])],
     "902": [("aabvh", "Beverly Hills Playhouse", "8440 Wilshire Blvd, Beverly Hills, CA 90211", [3, 5])],
 }
