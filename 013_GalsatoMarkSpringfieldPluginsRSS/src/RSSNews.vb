@@ -388,6 +388,8 @@ Public Class RSSNews
 					Dim intFeedID As Integer = Convert.ToInt32(lvwFeeds.SelectedItems(0).SubItems(1).Text)
 
 					If strFeedURL.Length > 0 Then
+						'Setup the Proxy Server stuff
+						Internet.SetupProxy()
 						Dim dt As DataTable = Me.GetRSSFeed(strFeedURL, intFeedID)
 						If Not (dt Is Nothing) Then
 							Dim dr As DataRow
