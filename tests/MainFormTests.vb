@@ -151,16 +151,43 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub RemoveAllDataEmptiesThePluginsFolders()
+    Public Sub RemovePluginDataAndRemoveAllDataEmptyThePluginsFolders()
         Using ipod As New TestIPod, d As New Dialogs
             Dim files As String = Path.Combine(ipod.Root, Application.ProductName & " Files")
-            Directory.CreateDirectory(files)
-            File.WriteAllText(Path.Combine(files, "a.txt"), "a")
             Run(Sub(main)
-                    Using d2 As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.Yes))
-                        Click(main, "RemoveAllDataFromIPodToolStripMenuItem")
-                    End Using
-                    Assert.False(Directory.Exists(files))
+                    For Each item As String In {"RemovePluginDataFromIPodToolStripMenuItem", "RemoveAllDataFromIPodToolStripMenuItem"}
+                        Directory.CreateDirectory(files)
+                        File.WriteAllText(Path.Combine(files, "a.txt"), "a")
+                        Using d2 As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.Yes))
+                            Click(main, item)
+                        End Using
+                        Assert.False(Directory.Exists(files))
+                    Next
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAnotherIPodHandsItToThePlugins()
+        Using ipod As New TestIPod, other As New TestIPod, d As New Dialogs
+            File.WriteAllLines(Environment.GetEnvironmentVariable("SHAREPOD_IPODS"), {ipod.Root, other.Root})
+            Run(Sub(main)
+                    Dim box As ToolStripComboBox = Member(Of ToolStripComboBox)(main, "tcbiPod")
+                    Assert.Equal(2, box.Items.Count)
+                    box.SelectedIndex = 1
+                    Dim plugin As BasePlugin = Member(Of ArrayList)(main, "plugins").Cast(Of BasePlugin).Single()
+                    Assert.Equal(other.Drive, plugin.iPodDrive)
+                    Assert.Equal(box.Text, plugin.iPodName)
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesNeedsARegisteredCopy()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Click(main, "CheckForUpdatesToolStripMenuItem")
+                    Assert.Contains("unregistered copy", d.Shown.Last())
                 End Sub, "FolderFile")
         End Using
     End Sub
