@@ -17,12 +17,7 @@ Public Class FolderFileTests
     ''' backslash ("E:\"), so the test iPod's folder is handed over in that form.</summary>
     Private Shared Function Open(ByVal ipod As TestIPod, Optional ByVal keep As Boolean = False) As Object
         If Not keep Then File.Delete(Application.UserAppDataPath & "\FolderFile.xml")
-        Dim plugin As Object = TestPlugins.Load("FolderFile", ipod)
-        plugin.iPodDrive = ipod.Root.TrimEnd("/"c) & "\"
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("FolderFile", ipod)
     End Function
 
     ''' <summary>A source file (with its text) or folder on the "PC", in the scratch folder.</summary>

@@ -9,14 +9,7 @@ Public Class GasPricesTests
     Private Shared Function Open(ByVal ipod As TestIPod) As Object
         File.Delete(Application.UserAppDataPath & "\Gas Prices.xml")
         TestWeb.UseProxy()
-        Return Show(TestPlugins.Load("GasPrices", ipod))
-    End Function
-
-    Private Shared Function Show(ByVal plugin As Object) As Object
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("GasPrices", ipod)
     End Function
 
     ''' <summary>Fills the Parameters dialog the way a user does and presses OK.</summary>
@@ -65,7 +58,7 @@ Public Class GasPricesTests
                 plugin.EditButtonClicked()
             End Using
             Assert.Equal({"1", "6", "60601", "Diesel", "Work"}, Texts(Items(plugin).Items(0)))
-            Assert.Equal("Work", Items(Show(TestPlugins.Load("GasPrices", ipod))).Items(0).SubItems(5).Text)
+            Assert.Equal("Work", Items(TestPlugins.Shown("GasPrices", ipod)).Items(0).SubItems(5).Text)
 
             Items(plugin).Items(0).Selected = True
             Using d As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.Yes))
@@ -83,7 +76,7 @@ Public Class GasPricesTests
             Add(plugin, "Home", "10001")
             Add(plugin, "Work", "60601")
             Items(plugin).Items(0).Checked = False
-            Assert.False(Items(Show(TestPlugins.Load("GasPrices", ipod))).Items(0).Checked)
+            Assert.False(Items(TestPlugins.Shown("GasPrices", ipod)).Items(0).Checked)
             plugin.Synchronize()
             Assert.Equal({"Work.txt"}, Directory.GetFiles(Path.Combine(ipod.Root, "Notes", "Gas Prices")).Select(Function(f) Path.GetFileName(f)))
             plugin.RemoveDataFromiPod()

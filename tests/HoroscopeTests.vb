@@ -14,14 +14,7 @@ Public Class HoroscopeTests
     Private Shared Function Open(ByVal ipod As TestIPod) As Object
         File.Delete(Application.UserAppDataPath & "\Horoscope.xml")
         TestWeb.UseProxy()
-        Return Show(TestPlugins.Load("Horoscope", ipod))
-    End Function
-
-    Private Shared Function Show(ByVal plugin As Object) As Object
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("Horoscope", ipod)
     End Function
 
     Private Shared Function Signs(ByVal plugin As Object) As ListView
@@ -89,7 +82,7 @@ Public Class HoroscopeTests
             Next
             Assert.Equal(2, Directory.GetDirectories(Path.Combine(ipod.Root, "Notes", "Horoscopes")).Length)
             ' The checks are kept for the next start.
-            Dim again As ListView = Signs(Show(TestPlugins.Load("Horoscope", ipod)))
+            Dim again As ListView = Signs(TestPlugins.Shown("Horoscope", ipod))
             Assert.Equal({4, 11}, again.CheckedIndices.Cast(Of Integer))
 
             plugin.RemoveDataFromiPod()

@@ -10,11 +10,7 @@ Public Class MoviesTributeTests
     Private Shared Function Open(ByVal ipod As TestIPod, Optional ByVal keep As Boolean = False) As Object
         TestWeb.UseProxy()
         If Not keep Then File.Delete(Path.Combine(Application.UserAppDataPath, "Showtimes Tribute.xml"))
-        Dim plugin As Object = TestPlugins.Load("MoviesTribute", ipod)
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("MoviesTribute", ipod)
     End Function
 
     ''' <summary>Picks the city from the site's list and ticks the theatres at the given rows of the result, which is counted.</summary>

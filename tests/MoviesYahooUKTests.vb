@@ -10,11 +10,7 @@ Public Class MoviesYahooUKTests
     Private Shared Function Open(ByVal ipod As TestIPod, Optional ByVal keep As Boolean = False) As Object
         TestWeb.UseProxy()
         If Not keep Then File.Delete(Path.Combine(Application.UserAppDataPath, "Showtimes Yahoo UK.xml"))
-        Dim plugin As Object = TestPlugins.Load("MoviesYahooUK", ipod)
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("MoviesYahooUK", ipod)
     End Function
 
     ''' <summary>Searches for the place and ticks the cinemas at the given rows of the result.</summary>

@@ -34,11 +34,7 @@ Public Class MusicListingTests
     ''' <summary>The plugin as the program shows it, its browser listing the test iPod.</summary>
     Private Shared Function Open(ByVal ipod As TestIPod) As Object
         MakeIPod(ipod.Root, Songs.Replace("'", """"))
-        Dim plugin As Object = TestPlugins.Load("MusicListing", ipod)
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("MusicListing", ipod)
     End Function
 
     Private Shared Function SongList(ByVal plugin As Object) As ListView

@@ -37,10 +37,7 @@ Public Class OutlookCalendarTests
 
     ''' <summary>The plugin as the program loads it, shown in a window so its Load runs.</summary>
     Private Shared Function Show(ByVal ipod As TestIPod) As Object
-        Dim p As Object = TestPlugins.Load("OutlookCalendar", ipod)
-        Dim f As New Form
-        f.Controls.Add(CType(p, Control))
-        f.Show()
+        Dim p As Object = TestPlugins.Shown("OutlookCalendar", ipod)
         Application.DoEvents()
         Return p
     End Function

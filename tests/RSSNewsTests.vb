@@ -12,14 +12,7 @@ Public Class RSSNewsTests
         File.Delete(Application.UserAppDataPath & "\RSS News.xml")
         File.Delete(Application.UserAppDataPath & "\RSS News History.xml")
         TestWeb.UseProxy()
-        Return Show(TestPlugins.Load("RSSNews", ipod))
-    End Function
-
-    Private Shared Function Show(ByVal plugin As Object) As Object
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("RSSNews", ipod)
     End Function
 
     Private Shared Function Fill(ByVal desc As String, ByVal url As String, ByVal full As Boolean) As Action(Of Form)
@@ -66,7 +59,7 @@ Public Class RSSNewsTests
                 plugin.EditButtonClicked()
             End Using
             Assert.Equal({"1", "Tennis", "http://rss.sportsdesk.example.com/rss/tennis.xml", "False"}, Texts(Feeds(plugin).Items(0)))
-            Assert.Equal("Tennis", Feeds(Show(TestPlugins.Load("RSSNews", ipod))).Items(0).SubItems(2).Text)
+            Assert.Equal("Tennis", Feeds(TestPlugins.Shown("RSSNews", ipod)).Items(0).SubItems(2).Text)
 
             Feeds(plugin).Items(0).Selected = True
             Using d As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.Yes))
@@ -84,7 +77,7 @@ Public Class RSSNewsTests
             Add(plugin, "World", World)
             Add(plugin, "Tennis", "http://rss.sportsdesk.example.com/rss/tennis.xml")
             Feeds(plugin).Items(0).Checked = False
-            Assert.False(Feeds(Show(TestPlugins.Load("RSSNews", ipod))).Items(0).Checked)
+            Assert.False(Feeds(TestPlugins.Shown("RSSNews", ipod)).Items(0).Checked)
             plugin.Synchronize()
             Assert.False(Directory.Exists(NotesDir(ipod, "World")))
             Assert.Equal(8, Directory.GetFiles(NotesDir(ipod, "Tennis")).Length)

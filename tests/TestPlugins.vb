@@ -22,4 +22,13 @@ Public Module TestPlugins
         Return p
     End Function
 
+    ''' <summary>The plugin loaded as above and shown in a window, as the program shows it.</summary>
+    Public Function Shown(ByVal name As String, ByVal ipod As TestIPod) As Object
+        Dim plugin As Object = Load(name, ipod)
+        Dim host As New Form
+        host.Controls.Add(CType(plugin, Control))
+        host.Show()
+        Return plugin
+    End Function
+
 End Module

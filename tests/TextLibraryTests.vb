@@ -11,11 +11,7 @@ Public Class TextLibraryTests
 
     Private Shared Function Open(ByVal ipod As TestIPod, Optional ByVal location As String = "N") As Object
         Call New SettingsDB().SetSetting("Notes Library", "NoteLocation", location)
-        Dim plugin As Object = TestPlugins.Load("TextLibrary", ipod)
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("TextLibrary", ipod)
     End Function
 
     ''' <summary>Fills NoteEditor and saves.</summary>

@@ -13,14 +13,7 @@ Public Class WeatherChannelTests
     Private Shared Function Open(ByVal ipod As TestIPod) As Object
         File.Delete(Application.UserAppDataPath & "\Weather Channel.xml")
         TestWeb.UseProxy()
-        Return Show(TestPlugins.Load("WeatherChannel", ipod))
-    End Function
-
-    Private Shared Function Show(ByVal plugin As Object) As Object
-        Dim host As New Form
-        host.Controls.Add(CType(plugin, Control))
-        host.Show()
-        Return plugin
+        Return TestPlugins.Shown("WeatherChannel", ipod)
     End Function
 
     ''' <summary>Fills the Edit dialog the way a user does and presses OK.</summary>
@@ -68,7 +61,7 @@ Public Class WeatherChannelTests
             Assert.Equal({"1", "5", "metric", "UKXX0085", "London"}, lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
 
             ' A new instance reads the saved list back.
-            Assert.Equal("London", Items(Show(TestPlugins.Load("WeatherChannel", ipod))).Items(0).SubItems(5).Text)
+            Assert.Equal("London", Items(TestPlugins.Shown("WeatherChannel", ipod)).Items(0).SubItems(5).Text)
 
             Items(plugin).Items(0).Selected = True
             Using d As New Dialogs(Sub(f) Dialogs.Close(f, DialogResult.No))
@@ -142,7 +135,7 @@ Public Class WeatherChannelTests
             Dim notes As String = Path.Combine(ipod.Root, "Notes", "Weather Channel")
             Assert.Equal(2, Directory.GetFiles(notes).Length)
             ' The unchecked location stays unchecked in the saved list.
-            Assert.False(Items(Show(TestPlugins.Load("WeatherChannel", ipod))).Items(2).Checked)
+            Assert.False(Items(TestPlugins.Shown("WeatherChannel", ipod)).Items(2).Checked)
 
             plugin.RemoveDataFromiPod()
             Assert.False(Directory.Exists(notes))
