@@ -59,5 +59,11 @@ Public Class Dialogs
         If active.Peek() Is Me Then active.Pop()
         timer.Stop()
         timer.Dispose()
+        ' The job leaves its closed windows to the garbage collector; under Mono the finalizer of
+        ' an owned window lays out its owner on the finalizer thread and can crash the run, so
+        ' they are disposed here, on the UI thread.
+        For Each f As Form In seen
+            If Not f.Visible AndAlso Not f.IsDisposed Then f.Dispose()
+        Next
     End Sub
 End Class
