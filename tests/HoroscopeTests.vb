@@ -90,4 +90,20 @@ Public Class HoroscopeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FailedDownloadIsReportedAndWritesNoNote()
+        Using ipod As New TestIPod
+            Dim plugin As Object = Open(ipod)
+            Call New SettingsDB().SetSetting("Horoscope", "Days", "1")
+            plugin.SettingsChanged()
+            Signs(plugin).Items(0).Checked = True
+            Call New SettingsDB().SetSetting("Proxy", "ProxyPort", "9")   ' nothing answers there
+            Using d As New Dialogs
+                plugin.Synchronize()
+                Assert.Contains("The horoscope page could not be downloaded." & vbCrLf & "ERROR:", d.Shown.Single())
+            End Using
+            Assert.False(Directory.Exists(Path.Combine(ipod.Root, "Notes", "Horoscopes")))
+        End Using
+    End Sub
+
 End Class

@@ -219,8 +219,8 @@ Public Class Internet
 
             Return Html
         Catch ex As Exception
-            ' Failures return an empty string, the same as an empty page.
-            Return ""
+            ' Failures return "ERROR:" followed by the reason, which the callers test for.
+            Return "ERROR:" & ex.Message
         End Try
     End Function
 
