@@ -223,6 +223,37 @@ Public Class FolderFileTests
     End Sub
 
     <Fact>
+    Public Sub SingleFileOfAMonoPathIsCopiedUnderItsOwnName()
+        Using ipod As New TestIPod
+            Dim plugin As Object = Open(ipod)
+            Dim one As String = Path.Combine(ipod.Root, "one.txt")
+            File.WriteAllText(one, "1")
+            Drop(plugin, one)
+            Sync(plugin)
+            Assert.Equal("1", File.ReadAllText(OnIPod(ipod, "one.txt/one.txt")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FolderOfAMonoPathIsNamedAfterItAndOnlyADeletedSourceGoes()
+        Using ipod As New TestIPod
+            Dim plugin As Object = Open(ipod)
+            Dim folder As String = Path.Combine(ipod.Root, "Alpha")
+            Directory.CreateDirectory(Path.Combine(folder, "Sub"))
+            File.WriteAllText(Path.Combine(folder, "a.txt"), "A")
+            File.WriteAllText(Path.Combine(folder, "Sub", "b.txt"), "B")
+            Call New SettingsDB().SetSetting("FolderFile", "RemoveMissingFiles", "True")
+            Drop(plugin, folder)
+            Assert.Equal("Alpha", Items(plugin).Items(0).SubItems(2).Text)
+            Sync(plugin)
+            File.Delete(Path.Combine(folder, "a.txt"))
+            Sync(plugin)
+            Assert.False(File.Exists(OnIPod(ipod, "Alpha/a.txt")))
+            Assert.Equal("B", File.ReadAllText(OnIPod(ipod, "Alpha/Sub/b.txt")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemoveDataFromiPodDeletesTheFilesFolder()
         Using ipod As New TestIPod
             Dim plugin As Object = Open(ipod)

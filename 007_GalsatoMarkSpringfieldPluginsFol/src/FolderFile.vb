@@ -199,8 +199,8 @@ Public Class FolderFile
                     ' Whether an entry is a file is fixed here. Edit never writes it back.
                     isFile = File.Exists(filePath)
                     ' A drive root such as "C:\" yields an empty description. A path with no
-                    ' backslash, or one only at index 0, is used whole.
-                    Dim pos As Integer = filePath.LastIndexOf("\")
+                    ' separator ("\" or Mono's "/"), or one only at index 0, is used whole.
+                    Dim pos As Integer = filePath.LastIndexOfAny("\/".ToCharArray())
                     If pos > 0 Then
                         desc = filePath.Substring(pos + 1)
                     Else
@@ -276,7 +276,7 @@ Public Class FolderFile
 
             If IsFile Then
                 'Get the filename
-                pos = Path.LastIndexOf("\")
+                pos = Path.LastIndexOfAny("\/".ToCharArray())
                 Dim filename As String = Path.Substring(pos + 1)
                 'If the destination is ..."\Ipod Files"
                 If DestinationFolder = iPodDriveLetter & Application.ProductName & " Files" Then
