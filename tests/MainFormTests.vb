@@ -151,6 +151,18 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub NextScheduledSyncIsAWeekOnWhenTodaysTimeHasPassed()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim today As String = Date.Today.DayOfWeek.ToString.Substring(0, 3)
+            Call New SettingsDB().SetSetting(Application.ProductName, "Sync" & today, "true")
+            Call New SettingsDB().SetSetting(Application.ProductName, "SyncTime" & today, "12:00 AM")
+            Run(Sub(main)
+                    Assert.Equal("Next sync: " & Date.Today.AddDays(7).ToShortDateString & " 12:00 AM", Member(Of StatusBarPanel)(main, "sbpNextSync").Text)
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemovePluginDataAndRemoveAllDataEmptyThePluginsFolders()
         Using ipod As New TestIPod, d As New Dialogs
             Dim files As String = Path.Combine(ipod.Root, Application.ProductName & " Files")
@@ -178,6 +190,31 @@ Public Class MainFormTests
                     Dim plugin As BasePlugin = Member(Of ArrayList)(main, "plugins").Cast(Of BasePlugin).Single()
                     Assert.Equal(other.Drive, plugin.iPodDrive)
                     Assert.Equal(box.Text, plugin.iPodName)
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterARefreshTheChosenIPodStaysAndEjectTakesTheOneShown()
+        Using a As New TestIPod, b As New TestIPod, c As New TestIPod, d As New Dialogs
+            Dim list As String = Environment.GetEnvironmentVariable("SHAREPOD_IPODS")
+            File.WriteAllLines(list, {a.Root, b.Root})
+            Run(Sub(main)
+                    Dim box As ToolStripComboBox = Member(Of ToolStripComboBox)(main, "tcbiPod")
+                    Dim drive As Func(Of String) = Function() Member(Of ArrayList)(main, "plugins").Cast(Of BasePlugin).Single().iPodDrive
+                    box.SelectedIndex = 1
+                    File.WriteAllLines(list, {a.Root, b.Root, c.Root})
+                    Click(main, "CheckForIPodsToolStripMenuItem")
+                    Assert.Equal(b.Drive, drive())
+                    box.SelectedIndex = 2
+                    Assert.Equal(c.Drive, drive())
+                    Click(main, "EjectIPodToolStripMenuItem")
+                    Assert.Equal({a.Root, b.Root}, File.ReadAllLines(list))
+                    box.SelectedIndex = 1
+                    Assert.Equal(b.Drive, drive())
+                    Click(main, "EjectIPodToolStripMenuItem")
+                    Assert.Equal({a.Root}, File.ReadAllLines(list))
+                    Assert.Equal(a.Drive, drive())
                 End Sub, "FolderFile")
         End Using
     End Sub
@@ -293,6 +330,29 @@ Public Class MainFormTests
                     Invoke(main, "PlugIn_MessageStop")
                     Assert.Null(Member(Of Form)(main, "myMessageWindow"))
                 End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelDuringASyncStopsIt()
+        Using ipod As New TestIPod, d As New Dialogs
+            File.Delete(Application.UserAppDataPath & "\Horoscope.xml")
+            TestWeb.UseProxy()
+            Run(Sub(main)
+                    For Each li As ListViewItem In Dialogs.Find(Of ListView)(Member(Of ArrayList)(main, "plugins")(0), "lvwSigns").Items
+                        li.Checked = True
+                    Next
+                    Using timer As New Timer With {.Interval = 50, .Enabled = True}
+                        AddHandler timer.Tick, Sub()
+                                                   Dim window As Form = Member(Of Form)(main, "myMessageWindow")
+                                                   If window IsNot Nothing Then Dialogs.Find(Of Button)(window, "btnCancel").PerformClick()
+                                               End Sub
+                        Click(main, "SyncPluginToolStripMenuItem")
+                    End Using
+                    ' Each of the 12 signs has 3 days; the sync stops before the next sign.
+                    Assert.InRange(Directory.GetFiles(Path.Combine(ipod.Root, "Notes", "Horoscopes"), "*", SearchOption.AllDirectories).Length, 3, 33)
+                    Assert.Null(Member(Of Form)(main, "myMessageWindow"))
+                End Sub, "Horoscope")
         End Using
     End Sub
 

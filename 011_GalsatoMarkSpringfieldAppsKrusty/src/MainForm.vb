@@ -412,6 +412,7 @@ Partial Public Class MainForm
     Private Sub PlugIn_ProgressUpdate(ByVal Message As String, ByVal CurrentValue As Integer)
         If Not myMessageWindow Is Nothing Then
             myMessageWindow.Message = Message
+            Application.DoEvents()
             If CurrentValue < myMessageWindow.OverallProgressMax Then
                 myMessageWindow.OverallProgressValue = CurrentValue
             ElseIf CurrentValue < myMessageWindow.OverallProgressMin Then
@@ -451,6 +452,7 @@ Partial Public Class MainForm
     Private Sub PlugIn_MessageUpdate(ByVal Message As String)
         If Not myMessageWindow Is Nothing Then
             myMessageWindow.Message = Message
+            Application.DoEvents()
             myMessageWindow.Refresh()
         End If
     End Sub
@@ -627,7 +629,9 @@ Partial Public Class MainForm
 
             If tcbiPod.Items.Count > 0 Then
                 If Not IsNothing(oldipod.iPod) Then
-                    tcbiPod.SelectedItem = oldipod
+                    For Each aval As AddValue In iPodList
+                        If CType(aval.value, AvailableiPodInfo).Name = oldipod.Name Then tcbiPod.SelectedItem = aval
+                    Next
                     If CType(tcbiPod.SelectedItem.Value, AvailableiPodInfo).Name <> oldipod.Name Then
                         tcbiPod.SelectedIndex = -1  'had to do this so the iPodSelectionChanged fires
                     End If
@@ -876,7 +880,6 @@ Partial Public Class MainForm
                     nextAutoSync = Date.Parse(nextSync.ToShortDateString & " " & sDB.GetSetting(Application.ProductName, "SyncTime" & dayofWeek, "12:00 AM"))
                     If nextAutoSync < Date.Now Then
                         nextAutoSync = Date.MinValue
-                        Exit Do
                     Else
                         nextAutoSyncEject = Boolean.Parse(sDB.GetSetting(Application.ProductName, "SyncEject" & dayofWeek, "false"))
                         sbpNextSync.Text = String.Format(textRes.GetString("MSG_NEXT_AUTO_SYNC"), nextAutoSync.ToShortDateString, nextAutoSync.ToString("h:mm tt"))
