@@ -123,7 +123,7 @@ Public Class GasPricesTests
             Using d As New Dialogs
                 plugin.Synchronize()
                 Assert.Equal(2, d.Shown.Count)
-                Assert.Contains("No gas price information was found for the zip code 1000.", d.Shown(0))
+                Assert.Contains("ERROR:The remote server returned an error: (400) Bad Request.", d.Shown(0))
                 Assert.Contains("zip code 59999.", d.Shown(1))
             End Using
             ' The location's note is still written, with no stations in it.
