@@ -357,9 +357,33 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub EachPluginsToolbarAndDescriptionFitTheWindow()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim all As String() = (New Plugin).GetPluginTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name"))).ToArray()
+            Run(Sub(main)
+                    Dim bar As ToolStrip = Member(Of ToolStrip)(main, "tstMain")
+                    Dim description As LinkLabel = Member(Of LinkLabel)(main, "lnkDescription")
+                    Dim shown As Integer = 0
+                    For Each group As Button In Member(Of Panel)(main, "pnlPlugins").Controls.OfType(Of Button).ToList()
+                        group.PerformClick()
+                        For Each li As ListViewItem In Member(Of ListView)(main, "lvwPlugins").Items
+                            li.Selected = True
+                            bar.PerformLayout()
+                            Assert.Equal(li.Text & ": ", li.Text & ": " & String.Join(", ", bar.Items.Cast(Of ToolStripItem).Where(Function(i) i.Placement = ToolStripItemPlacement.Overflow).Select(Function(i) i.Text)))
+                            Assert.InRange(description.GetPreferredSize(New Size(description.Width, 0)).Height, 0, description.Height)
+                            shown += 1
+                        Next
+                    Next
+                    Assert.Equal(all.Length, shown)
+                End Sub, all)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsProductAndVersion()
         Using about As New About
             about.Show()
+            Assert.Equal("About " & Application.ProductName, about.Text)
             Assert.Contains(Application.ProductVersion, Dialogs.Find(Of Label)(about, "lblVersion").Text)
             Assert.Contains(Application.ProductName, Dialogs.Find(Of LinkLabel)(about, "lnkWeb").Text)
         End Using
