@@ -29,6 +29,11 @@ Public Class MessageWindow
 
         Me.picIcon.Visible = True
         Me.picBackupPlus.Visible = False
+
+        ' Under Mono the toolbar or menu that started the job keeps the mouse captured until the
+        ' job ends; taking and releasing the capture here lets Cancel have its click.
+        Me.Capture = True
+        Me.Capture = False
     End Sub
 
     ' Property to set the value of the Overall Progress Bar
