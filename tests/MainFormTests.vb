@@ -380,6 +380,27 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub EjectStaysAtTheRightAfterAPluginWithItsOwnButton()
+        Using ipod As New TestIPod, d As New Dialogs
+            Run(Sub(main)
+                    Dim list As ListView = Member(Of ListView)(main, "lvwPlugins")
+                    For Each name As String In {"RSSNews", "WeatherChannel"}
+                        For Each group As Button In Member(Of Panel)(main, "pnlPlugins").Controls.OfType(Of Button).ToList()
+                            group.PerformClick()
+                            For Each li As ListViewItem In list.Items.Cast(Of ListViewItem).Where(Function(i) CType(i.Tag, BasePlugin).Name = name).ToList()
+                                li.Selected = True
+                            Next
+                        Next
+                    Next
+                    Application.DoEvents()
+                    Dim eject As ToolStripItem = Member(Of ToolStripItem)(main, "tbtEject")
+                    Assert.Equal(ToolStripItemPlacement.Main, eject.Placement)
+                    Assert.True(eject.Bounds.Left > Member(Of ToolStripItem)(main, "tbtSyncAll").Bounds.Right)
+                End Sub, "RSSNews", "WeatherChannel")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsProductAndVersion()
         Using about As New About
             about.Show()

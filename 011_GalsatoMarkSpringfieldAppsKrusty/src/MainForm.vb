@@ -506,6 +506,7 @@ Partial Public Class MainForm
             Plugin.Show()
 
             'set buttons
+            tstMain.SuspendLayout()
             tbtAdd.Visible = Plugin.RequiresAddButton
             tbtEdit.Visible = Plugin.RequiresEditButton
             tbtRemove.Visible = Plugin.RequiresRemoveButton
@@ -536,6 +537,7 @@ Partial Public Class MainForm
                 tbtCustom1.ImageIndex = iNdEx
                 tbtCustom1.Visible = True
             End If
+            tstMain.ResumeLayout()
         Catch ex As Exception
             LogFile.WriteLog("DisplayPlugin", ex.Message)
         End Try
