@@ -384,19 +384,32 @@ Public Class MainFormTests
         Using ipod As New TestIPod, d As New Dialogs
             Run(Sub(main)
                     Dim list As ListView = Member(Of ListView)(main, "lvwPlugins")
-                    For Each name As String In {"RSSNews", "WeatherChannel"}
-                        For Each group As Button In Member(Of Panel)(main, "pnlPlugins").Controls.OfType(Of Button).ToList()
-                            group.PerformClick()
-                            For Each li As ListViewItem In list.Items.Cast(Of ListViewItem).Where(Function(i) CType(i.Tag, BasePlugin).Name = name).ToList()
-                                li.Selected = True
-                            Next
-                        Next
-                    Next
-                    Application.DoEvents()
+                    Dim pick As Action(Of String()) = Sub(names)
+                                                          For Each name As String In names
+                                                              For Each group As Button In Member(Of Panel)(main, "pnlPlugins").Controls.OfType(Of Button).ToList()
+                                                                  group.PerformClick()
+                                                                  For Each li As ListViewItem In list.Items.Cast(Of ListViewItem).Where(Function(i) CType(i.Tag, BasePlugin).Name = name).ToList()
+                                                                      li.Selected = True
+                                                                  Next
+                                                              Next
+                                                              Application.DoEvents()
+                                                          Next
+                                                      End Sub
+                    pick({"RSSNews", "WeatherChannel"})
                     Dim eject As ToolStripItem = Member(Of ToolStripItem)(main, "tbtEject")
                     Assert.Equal(ToolStripItemPlacement.Main, eject.Placement)
                     Assert.True(eject.Bounds.Left > Member(Of ToolStripItem)(main, "tbtSyncAll").Bounds.Right)
-                End Sub, "RSSNews", "WeatherChannel")
+                    'in a narrower window, buttons that overflowed come back in order
+                    main.Width = 980
+                    pick({"RSSNews", "Horoscope"})
+                    Dim before As ToolStripItem = Member(Of ToolStripItem)(main, "tbtSettings")
+                    For Each name As String In {"tbtSyncPlugin", "tbtSyncAll", "tbtEject"}
+                        Dim item As ToolStripItem = Member(Of ToolStripItem)(main, name)
+                        Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+                        Assert.True(item.Bounds.Left >= before.Bounds.Right, name)
+                        before = item
+                    Next
+                End Sub, "RSSNews", "WeatherChannel", "Horoscope")
         End Using
     End Sub
 

@@ -506,7 +506,6 @@ Partial Public Class MainForm
             Plugin.Show()
 
             'set buttons
-            tstMain.SuspendLayout()
             tbtAdd.Visible = Plugin.RequiresAddButton
             tbtEdit.Visible = Plugin.RequiresEditButton
             tbtRemove.Visible = Plugin.RequiresRemoveButton
@@ -537,7 +536,7 @@ Partial Public Class MainForm
                 tbtCustom1.ImageIndex = iNdEx
                 tbtCustom1.Visible = True
             End If
-            tstMain.ResumeLayout()
+            tstMain.PerformLayout()
         Catch ex As Exception
             LogFile.WriteLog("DisplayPlugin", ex.Message)
         End Try
