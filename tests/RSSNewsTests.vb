@@ -25,8 +25,13 @@ Public Class RSSNewsTests
     End Function
 
     Private Shared Sub Add(ByVal plugin As Object, ByVal desc As String, ByVal url As String, Optional ByVal full As Boolean = False)
-        Using d As New Dialogs(Fill(desc, url, full))
+        Dim edit As Form = Nothing
+        Using d As New Dialogs(Sub(f)
+                                   edit = f
+                                   Fill(desc, url, full)(f)
+                               End Sub)
             plugin.AddButtonClicked()
+            Assert.True(edit.IsDisposed)
         End Using
     End Sub
 

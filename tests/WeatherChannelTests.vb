@@ -28,8 +28,13 @@ Public Class WeatherChannelTests
     End Function
 
     Private Shared Sub Add(ByVal plugin As Object, ByVal desc As String, ByVal code As String, ByVal days As Integer, ByVal metric As Boolean)
-        Using d As New Dialogs(Fill(desc, code, days, metric))
+        Dim edit As Form = Nothing
+        Using d As New Dialogs(Sub(f)
+                                   edit = f
+                                   Fill(desc, code, days, metric)(f)
+                               End Sub)
             plugin.AddButtonClicked()
+            Assert.True(edit.IsDisposed)
         End Using
     End Sub
 

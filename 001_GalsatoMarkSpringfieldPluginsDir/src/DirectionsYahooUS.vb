@@ -117,6 +117,7 @@ Public Class DirectionsYahooUS
 
 			RefreshData()
 		End If
+		p.Dispose()
 	End Sub
 
 	Private Sub RefreshData()
@@ -325,6 +326,7 @@ Public Class DirectionsYahooUS
 		Catch ex As Exception
 			LogFile.WriteLog("DirectionsYahooUSPlugin.DirectionsYahooUS.EditButtonClicked", ex.Message, True, True)
 		End Try
+		p.Dispose()
 	End Sub
 
 #End Region

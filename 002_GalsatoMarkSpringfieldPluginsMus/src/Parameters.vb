@@ -261,6 +261,7 @@ Public Class Parameters
 
         Dim se As New StyleEditor(styleTable)
         se.ShowDialog(Me)
+        se.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click

@@ -77,5 +77,6 @@ Public Class Edit
         If v.ShowDialog() = DialogResult.OK Then
             DestinationFolder = v.DestinationFolder
         End If
+        v.Dispose()
     End Sub
 End Class

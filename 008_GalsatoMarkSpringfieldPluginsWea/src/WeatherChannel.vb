@@ -224,6 +224,7 @@ Partial Public Class WeatherChannel
             Save()
             RefreshData()
         End If
+        edit.Dispose()
     End Sub
 
     Public Overrides Sub RemoveButtonClicked()

@@ -338,6 +338,7 @@ Public Class RSSNews
 			'Re-Load the ListBox
 			Me.RefreshData()
 		End If
+		dlg.Dispose()
 	End Sub
 
 	Public Overrides Sub RemoveButtonClicked()
