@@ -3,7 +3,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Driving Directions plugin (001): routes fetched from the web stand-in's maps pages, kept in
+''' The Driving Directions plugin: routes fetched from the web stand-in's maps pages, kept in
 ''' its data file and written to the iPod as notes.
 ''' </summary>
 <Collection("iPod")>

@@ -4,7 +4,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Folders and Files plugin (007): entries added, dropped, edited, removed, ticked, previewed,
+''' The Folders and Files plugin: entries added, dropped, edited, removed, ticked, previewed,
 ''' synchronized under the iPod's "&lt;product&gt; Files" folder and removed from it. Sources are
 ''' Windows paths (backslashes, which MONO_IOMAP resolves), as the plugin parses them.
 ''' </summary>

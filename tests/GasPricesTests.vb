@@ -2,7 +2,7 @@ Imports System.IO
 Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
-''' <summary>The Gas Prices plugin (014) against the web stand-in (stubs/web/sites/gas.py).</summary>
+''' <summary>The Gas Prices plugin against the web stand-in (stubs/web/sites/gas.py).</summary>
 <Collection("iPod")>
 Public Class GasPricesTests
 

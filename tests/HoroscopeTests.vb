@@ -4,7 +4,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Horoscope plugin (015) against the web stand-in (stubs/web/sites/horoscope.py): its sign
+''' The Horoscope plugin against the web stand-in (stubs/web/sites/horoscope.py): its sign
 ''' check boxes, settings control, preview, Synchronize and removal of its notes.
 ''' </summary>
 <Collection("iPod")>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
-''' <summary>The Canadian showtimes plugin (006) against the stand-in of its listings site (stubs/web/sites/tribute.py).</summary>
+''' <summary>The Canadian showtimes plugin against the stand-in of its listings site (stubs/web/sites/tribute.py).</summary>
 <Collection("iPod")>
 Public Class MoviesTributeTests
 

@@ -3,7 +3,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Movie Showtimes plugin (005): theaters found by zip code on the web stand-in's cinema pages,
+''' The Movie Showtimes plugin: theaters found by zip code on the web stand-in's cinema pages,
 ''' their showtimes previewed and written to the iPod as notes.
 ''' </summary>
 <Collection("iPod")>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
-''' <summary>The UK + Ireland showtimes plugin (004) against the stand-in of its listings site (stubs/web/sites/ukmovies.py).</summary>
+''' <summary>The UK + Ireland showtimes plugin against the stand-in of its listings site (stubs/web/sites/ukmovies.py).</summary>
 <Collection("iPod")>
 Public Class MoviesYahooUKTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' The Music Listing plugin (002) over an iPod whose track database is written by the SharePodLib
+''' The Music Listing plugin over an iPod whose track database is written by the SharePodLib
 ''' stand-in's make-ipod.py: its song browser (playlists and songs of the iPod), and the listing
 ''' of the selected songs as text, CSV, HTML and tree HTML, with the Style Editor and its preview.
 ''' </summary>

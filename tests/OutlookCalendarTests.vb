@@ -3,7 +3,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Outlook calendar plugin (003) over an Outlook store file written by each test: days are
+''' The Outlook calendar plugin over an Outlook store file written by each test: days are
 ''' counted from today, appointments sit at fixed hours so the plugin's day ranges hold them
 ''' whatever the time of the run.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
-''' <summary>The RSS News plugin (013) against the web stand-in (stubs/web/sites/news.py).</summary>
+''' <summary>The RSS News plugin against the web stand-in (stubs/web/sites/news.py).</summary>
 <Collection("iPod")>
 Public Class RSSNewsTests
 

@@ -3,7 +3,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The text library plugin (012): the notes in the categories of the iPod's "Library", added and
+''' The text library plugin: the notes in the categories of the iPod's "Library", added and
 ''' edited with NoteEditor, previewed and removed, kept as notes or (setting "C") as contact cards.
 ''' </summary>
 <Collection("iPod")>

@@ -3,7 +3,7 @@ Imports Galsato.Mark.Springfield.Libraries.PluginLibrary
 Imports Xunit
 
 ''' <summary>
-''' The Weather Channel plugin (008) against the web stand-in (stubs/web/sites/weather.py): its
+''' The Weather Channel plugin against the web stand-in (stubs/web/sites/weather.py): its
 ''' locations list (Add / Edit / Remove, check box), preview, Synchronize and removal of its notes.
 ''' </summary>
 <Collection("iPod")>

@@ -1,4 +1,4 @@
-"""Stand-in for the cinema site's pages read by the Movie Showtimes plugin (005): the theater list for
+"""Stand-in for the cinema site's pages read by the Movie Showtimes plugin: the theater list for
 a zip code (www.fandango.com/<zip>_movietimes/?date=M/d/yyyy) and a theater's printable showtime
 page (www.fandango.com/theaterpage-prn.aspx?tid=<theater id>&date=M/d/yyyy). Both are built from
 the request with this module's own small tables of theaters (by the zip code's first three

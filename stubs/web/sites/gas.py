@@ -1,4 +1,4 @@
-"""Stand-in for the fuel price site the Gas Prices plugin (014) reads:
+"""Stand-in for the fuel price site the Gas Prices plugin reads:
 http://www.fuelmeup.com/go.php?zipcode=<zip>&radius=<miles>&product=<code>. The page is built
 from the zip code, radius and product code with this module's own small table of places and
 stations: each station's price comes from the place's price level, the fuel's step over regular

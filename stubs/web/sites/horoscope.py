@@ -1,5 +1,5 @@
 """Stand-in for the astrology site's daily horoscope pages
-(shine.yahoo.com/astrology/<sign>/daily-extended/<yyyyMMdd>), read by the Horoscope plugin (015).
+(shine.yahoo.com/astrology/<sign>/daily-extended/<yyyyMMdd>), read by the Horoscope plugin.
 Each page is written for the sign and the date in its address, from this module's own small
 table of signs (element, ruling planet, dates) and phrases, picked by a generator seeded with
 the sign and the date, so a sign's reading changes from day to day but is the same on every

@@ -1,5 +1,5 @@
 """Stand-in for the maps site's printable route page (maps.yahoo.com/print?q1=<from>&q2=<to>), read by
-the Driving Directions plugin (001). Each of q1 and q2 is "street, city state zip, country"; the
+the Driving Directions plugin. Each of q1 and q2 is "street, city state zip, country"; the
 city is placed with this module's own small table of places (by zip or postal code, else by city
 and state or province, and only in the country asked for), and the route is worked out from the
 two places: the distance from their positions (with a factor for roads), the steps from the

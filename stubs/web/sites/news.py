@@ -1,4 +1,4 @@
-"""Stand-in for the news sites whose RSS feeds the RSS News plugin (013) suggests (its embedded
+"""Stand-in for the news sites whose RSS feeds the RSS News plugin suggests (its embedded
 Suggestions.xml) and reads: each feed (http://<host>/rss/<section>.xml, RSS 2.0 with title,
 link, description, pubDate and sometimes author per item) and each story page its items link to
 (http://<host>/stories/<section>/<n>.html, an HTML page whose <body> holds the headline and the

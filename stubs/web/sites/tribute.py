@@ -1,4 +1,4 @@
-"""Stand-in for the Canadian movie listings site www.tribute.ca, read by the MoviesTribute plugin (006).
+"""Stand-in for the Canadian movie listings site www.tribute.ca, read by the MoviesTribute plugin.
 - /st.aspx?by_city=: the showtimes search page, whose <select  id="city"> lists every city of this
   module's small table as "<province>;<city>" values (names HTML-encoded, e.g. Montr&eacute;al).
 - /st.aspx?s=1&p=<province>&c=<city>: the theatres of that city, each in a <div class="showSearch2">

@@ -1,5 +1,5 @@
 """Stand-in for the UK and Ireland cinema listings site (uk.movies.yahoo.com/cinemas/index.html),
-read by the MoviesYahooUK plugin (004).
+read by the MoviesYahooUK plugin.
 - ?zip=<town or postcode>&sp=dr: the cinema search. The town is matched by name, a postcode by its
   area letters (SW1A 1AA -> SW); the page echoes the place back in its zip field and lists the
   place's cinemas as options of the "cid" select after the "*" (all cinemas) one. A place with no

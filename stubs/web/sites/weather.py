@@ -1,5 +1,5 @@
 """Stand-in for the weather site's XML feed (xml.weather.com/weather/local/<location code>), read by
-the Weather Channel plugin (008). The answer is built from the location code and the request's
+the Weather Channel plugin. The answer is built from the location code and the request's
 parameters (cc current conditions, dayf days of forecast, ut/ud/us/up units) with this module's
 own small table of places: sunrise and sunset are worked out from each place's latitude,
 longitude and time zone, temperatures from its climate and the season, and the day-to-day
