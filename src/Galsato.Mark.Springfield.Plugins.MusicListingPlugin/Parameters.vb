@@ -352,7 +352,7 @@ Public Class Parameters
                     Next
 
                     ' create the output file
-                    sw = New StreamWriter(destination, False, System.Text.Encoding.Default)
+                    sw = New StreamWriter(destination, False, System.Text.Encoding.GetEncoding(charSet))
 
                     ' write the stuff out
                     If radFormatCSV.Checked Then
@@ -366,15 +366,18 @@ Public Class Parameters
                         ExportText()
                     End If
 
-                    ' The export methods show their own errors and do not rethrow. After a failed
-                    ' write the file is still closed, the settings saved and the completion
-                    ' message shown.
+                    ' The export methods pass their errors on to the Catch below, which closes the
+                    ' file and shows the error, so a failed listing saves no settings and shows no
+                    ' completion message.
                     sw.Close()
 
                     SaveSettings()
 
                     MessageBox.Show(textRes.GetString("MSG_EXPORT_COMPLETE"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Catch e1 As Exception
+                    If Not sw Is Nothing Then
+                        sw.Close()
+                    End If
                     MessageBox.Show(e1.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
             Else
@@ -634,6 +637,9 @@ Public Class Parameters
             sw.WriteLine("</body>")
             sw.WriteLine("</html>")
         Catch e2 As Exception
+            If Not Preview Then
+                Throw
+            End If
             MessageBox.Show(e2.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
@@ -997,7 +1003,7 @@ Public Class Parameters
             sw.WriteLine("</tr>")
             sw.WriteLine("</table>")
         Catch e2 As Exception
-            MessageBox.Show(e2.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 
@@ -1088,7 +1094,7 @@ Public Class Parameters
             Next
 
         Catch e2 As Exception
-            MessageBox.Show(e2.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 
@@ -1185,7 +1191,7 @@ Public Class Parameters
             Next
 
         Catch e2 As Exception
-            MessageBox.Show(e2.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 
