@@ -28,9 +28,9 @@ Public Class SearchParameters
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' While the box is empty, OK does nothing, so the dialog stays open and DialogResult stays
-        ' unset.
-        If txtCity.Text.Length > 0 Then
+        ' While the box is empty or holds only spaces, OK does nothing, so the dialog stays open and
+        ' DialogResult stays unset.
+        If txtCity.Text.Trim().Length > 0 Then
             DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         End If
