@@ -44,7 +44,7 @@ Public Class TheaterList
         Dim netConnection As Internet = New Internet
 
         Try
-            sndData = netConnection.WebDownloadToString("http://uk.movies.yahoo.com/cinemas/index.html?zip=" & city & "&sp=dr")
+            sndData = netConnection.WebDownloadToString("http://uk.movies.yahoo.com/cinemas/index.html?zip=" & Uri.EscapeDataString(city) & "&sp=dr")
 
             ' A failed download shows up as a string with an "ERROR:" prefix. It is only
             ' logged, so the user sees an empty list with no message.
