@@ -50,7 +50,7 @@ Public Class SearchParameters
         loading = True
 
         strCityList = CityList()
-        If strCityList.GetUpperBound(0) > 0 Then
+        If strCityList.GetUpperBound(0) > 0 AndAlso strCityList(0).Length > 0 Then
             strCities = strCityList(0).Split(New Char() {"|"c})
             strCodes = strCityList(1).Split(New Char() {"|"c})
 
