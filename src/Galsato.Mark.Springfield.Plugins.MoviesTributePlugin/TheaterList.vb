@@ -23,9 +23,9 @@ Public Class TheaterList
     Private Sub AfterInitialize()
         Dim strArray() As String
 
-        ' This runs before the split, so both parts change: "P;Two Words" gives province "P" and
-        ' city "Two+Words".
-        city = city.Replace(" ", "+").Replace("'", "''")
+        ' This runs before the split, so both parts change: "P;O'Hara" gives city "O''Hara". Both
+        ' are URL-encoded when the request is built, a space becoming "+".
+        city = city.Replace("'", "''")
 
         strArray = city.Split(New [Char]() {";"c})
         province = strArray(0)
@@ -50,7 +50,7 @@ Public Class TheaterList
         Dim boolAlternate As Boolean = False
 
         Try
-            strURL = "http://www.tribute.ca/st.aspx?s=1&p=" & province & "&c=" & city
+            strURL = "http://www.tribute.ca/st.aspx?s=1&p=" & HttpUtility.UrlEncode(province) & "&c=" & HttpUtility.UrlEncode(city)
             strHTML = thisInternet.WebDownloadToString(strURL)
 
             If Not strHTML.StartsWith("ERROR:") Then
