@@ -179,11 +179,14 @@ Public Class FolderFileTests
             Dim preview As ListView = Dialogs.Find(Of ListView)(plugin, "lvwPreview")
             Dim target As String = plugin.iPodDrive & Application.ProductName & " Files\Docs\"
             Assert.Equal({target & "a.txt", target & "Sub\b.txt"}, preview.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
-            ' The progress window counts the ticked entries (it was given 0 as its maximum).
-            Dim max As Integer = -1
+            ' The progress window counts the ticked entries (it was given 0 as its maximum) and
+            ' closes once, when the sync ends.
+            Dim max As Integer = -1, stops As Integer = 0
             AddHandler CType(plugin, BasePlugin).ProgressStart, Sub(t, m, mn, mx, v, cancel) max = mx
+            AddHandler CType(plugin, BasePlugin).ProgressStop, Sub() stops += 1
             Sync(plugin)
             Assert.Equal(1, max)
+            Assert.Equal(1, stops)
             Assert.Equal("A", File.ReadAllText(OnIPod(ipod, "Docs/a.txt")))
             Assert.Equal("B", File.ReadAllText(OnIPod(ipod, "Docs/Sub/b.txt")))
             Assert.False(Directory.Exists(OnIPod(ipod, "c.txt")))
@@ -196,6 +199,16 @@ Public Class FolderFileTests
             File.SetLastWriteTime(folder & "\Sub\b.txt", Date.Now.AddMinutes(5))
             Sync(plugin)
             Assert.Equal("kept", File.ReadAllText(OnIPod(ipod, "Docs/a.txt")))
+            Assert.Equal("B2", File.ReadAllText(OnIPod(ipod, "Docs/Sub/b.txt")))
+
+            ' Cancel stops the copying after the file in hand.
+            For Each f As String In {folder & "\a.txt", folder & "\Sub\b.txt"}
+                File.WriteAllText(f, "new")
+                File.SetLastWriteTime(f, Date.Now.AddMinutes(10))
+            Next
+            AddHandler CType(plugin, BasePlugin).ProgressUpdate, Sub(m, v) CType(plugin, BasePlugin).ProgressCancelled = True
+            Sync(plugin)
+            Assert.Equal("new", File.ReadAllText(OnIPod(ipod, "Docs/a.txt")))
             Assert.Equal("B2", File.ReadAllText(OnIPod(ipod, "Docs/Sub/b.txt")))
         End Using
     End Sub
@@ -249,6 +262,11 @@ Public Class FolderFileTests
             File.Delete(Path.Combine(folder, "a.txt"))
             Sync(plugin)
             Assert.False(File.Exists(OnIPod(ipod, "Alpha/a.txt")))
+            Assert.Equal("B", File.ReadAllText(OnIPod(ipod, "Alpha/Sub/b.txt")))
+            ' A source that cannot be read, such as a folder on a drive that is not plugged in,
+            ' takes nothing off the iPod.
+            Directory.Move(folder, folder & "-away")
+            Sync(plugin)
             Assert.Equal("B", File.ReadAllText(OnIPod(ipod, "Alpha/Sub/b.txt")))
         End Using
     End Sub

@@ -6,6 +6,7 @@ Public Class FolderFile
     Private dbFile As String
     Private ds As DataSet
     Private filesToCopyDS As DataSet
+    Private scanIncomplete As Boolean
 
     Private textRes As System.Resources.ResourceManager = New System.Resources.ResourceManager("Galsato.Mark.Springfield.Plugins.FolderFilePlugin.AppText", System.Reflection.Assembly.GetExecutingAssembly)
 
@@ -318,8 +319,6 @@ Public Class FolderFile
 
         Catch ex As Exception
             LogFile.WriteLog("FolderFilePlugin.GetFilesToCopy", ex.Message, True, True)
-        Finally
-            OnProgressStop()
         End Try
 
         Return dt
@@ -407,6 +406,7 @@ Public Class FolderFile
         Catch ex As Exception
             ' On an error, the rows already gathered in this call are still returned.
             LogFile.WriteLog("FolderFilePlugin.FolderFile.GetDirectoryFilesToCopy", ex.Message, True, False)
+            scanIncomplete = True
         End Try
 
         Return dt
@@ -626,6 +626,7 @@ Public Class FolderFile
                 End If
             End If
         End If
+        frm.Dispose()
     End Sub
 
     Public Overrides Function GetSettingsControl() As PluginSettingsControl
@@ -650,6 +651,7 @@ Public Class FolderFile
 
         Dim allFilesToCopy As DataSet
         Try
+            scanIncomplete = False
             allFilesToCopy = New DataSet
 
             Dim ienum2 As IEnumerator
@@ -688,6 +690,7 @@ Public Class FolderFile
                 Dim ienum3 As IEnumerator
                 ienum3 = allFilesToCopy.Tables(0).Rows.GetEnumerator()
                 Do While ienum3.MoveNext()
+                    If ProgressCancelled Then Exit Do
                     newDR = CType(ienum3.Current, DataRow)
                     'Copy the file only if the file doesn't exist or if the file has been modified
                     If CType(newDR.Item("copy"), Boolean) = True Then
@@ -714,7 +717,7 @@ Public Class FolderFile
             End If
 
             'Clean up any unsynchronize files
-            If Boolean.Parse(db.GetSetting("FolderFile", "RemoveMissingFiles", "false")) = True Then
+            If Not ProgressCancelled AndAlso Not scanIncomplete AndAlso Boolean.Parse(db.GetSetting("FolderFile", "RemoveMissingFiles", "false")) = True Then
                 ' Only the default "<drive><ProductName> Files" tree is cleaned. Entries with a
                 ' custom destination outside it are never pruned.
                 CleanDirectory(iPodDrive & Application.ProductName & " Files", allFilesToCopy)
