@@ -106,32 +106,36 @@ Public Class Internet
                 Dim iDownloadedSize As Integer = 0
                 ' File.Create overwrites any existing file at this path.
                 Dim myFileStream As Stream = File.Create(LocalFile)
+                Try
 
-                ' It writes chunk per chunk of the file to disk until it is up and complete, unless we cancel.
-                Do While Not _ProgressCancelled
-                    ' Read the bytes from the URL
-                    iSize = objStream.Read(bWriteData, 0, cbBufferSize)
+                    ' It writes chunk per chunk of the file to disk until it is up and complete, unless we cancel.
+                    Do While Not _ProgressCancelled
+                        ' Read the bytes from the URL
+                        iSize = objStream.Read(bWriteData, 0, cbBufferSize)
 
-                    ' If there are no more bytes to read, then break out of the loop.
-                    If iSize <= 0 Then
-                        Exit Do
-                    End If
+                        ' If there are no more bytes to read, then break out of the loop.
+                        If iSize <= 0 Then
+                            Exit Do
+                        End If
 
-                    ' Write the data we download.
-                    myFileStream.Write(bWriteData, 0, iSize)
+                        ' Write the data we download.
+                        myFileStream.Write(bWriteData, 0, iSize)
 
-                    ' Update the size as we download the various chunks of the file.
-                    iDownloadedSize += cbBufferSize
+                        ' Update the size as we download the various chunks of the file.
+                        iDownloadedSize += iSize
 
-                    If iDownloadedSize < FileSize Then
-                        ' Raise the event only if we haven't downloaded everything, otherwise there will be one event too many as we wrap up the operation.
-                        RaiseEvent DownloadProceeding(iDownloadedSize)
-                    End If
-                Loop
+                        If iDownloadedSize < FileSize Then
+                            ' Raise the event only if we haven't downloaded everything, otherwise there will be one event too many as we wrap up the operation.
+                            RaiseEvent DownloadProceeding(iDownloadedSize)
+                        End If
+                    Loop
 
-                ' Close our file stream
-                objStream.Close()
-                myFileStream.Close()
+                Finally
+                    ' Close our file stream
+                    objStream.Close()
+                    myFileStream.Close()
+                    objResponse.Close()
+                End Try
 
                 ' The result is "OK" only when the loop ended at end of stream; a cancelled
                 ' download leaves the partial file and returns Nothing.
@@ -170,14 +174,15 @@ Public Class Internet
             ' Read the content as string
             Dim Html As String = reader.ReadToEnd()
             reader.Close()
+            response.Close()
             ' The comparison below is case-sensitive, so a page declaring "utf-8" in lower
             ' case is still fetched a second time.
             Dim WebCharSet As String = "UTF-8"
 
             ' Some pages do not use UTF-8 as their encoding type, so let's see if this one does.
-            Dim pos As Integer = Html.IndexOf("content=")
+            Dim pos As Integer = Html.LastIndexOf("content=", Math.Max(Html.IndexOf("charset="), 0))
 
-            ' The first "content=" in the text is used, even if it carries no charset, and a
+            ' The last "content=" before the first "charset=" in the text is used, and a
             ' match at index 0 is ignored.
             If pos > 0 Then
                 Dim epos As Integer = Html.IndexOf("""", pos + 9)
@@ -215,6 +220,7 @@ Public Class Internet
                 reader = New StreamReader(dataStream, System.Text.Encoding.GetEncoding(WebCharSet))
                 Html = reader.ReadToEnd()
                 reader.Close()
+                response.Close()
             End If
 
             Return Html
@@ -282,6 +288,7 @@ Public Class Internet
             ' Read the data in Text
             Dim data As String = reader.ReadToEnd()
             reader.Close()
+            resp.Close()
 
             downloadData = data
 
