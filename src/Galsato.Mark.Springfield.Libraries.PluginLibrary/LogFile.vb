@@ -46,7 +46,7 @@ Public Class LogFile
 
             If DisplayMessageBox Then
                 If IsError Then
-                    MessageBox.Show(sText.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(sText.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Else
                     MessageBox.Show(sText.ToString, "Message", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 End If
