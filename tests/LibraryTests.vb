@@ -13,6 +13,12 @@ Public Class LibraryTests
             Dim text As String = Note.GetEntireNoteText(ipod.Drive, "Lists", "Shopping.txt", False)
             Assert.Contains("milk", text)
             Assert.Contains("bread", text)
+            ' An empty note file reads back empty, with no error.
+            File.WriteAllText(Path.Combine(ipod.Root, "Notes", "Lists", "Empty.txt"), "")
+            Using d As New Dialogs
+                Assert.Equal("", Note.GetEntireNoteText(ipod.Drive, "Lists", "Empty.txt", False))
+                Assert.Empty(d.Shown)
+            End Using
         End Using
     End Sub
 

@@ -123,11 +123,11 @@ Public Class Note
                 ' GetNoteList and GetEntireNoteText read this layout back: the encoding
                 ' header, then the title inside TITLE tags, then the body. Encoding.UTF8 also
                 ' writes a byte-order mark.
-                Dim wr As New StreamWriter(sFile, False, Encoding.UTF8)
-                wr.WriteLine("<?xml encoding=""UTF8""?>")
-                wr.WriteLine("<TITLE>" & Title.Trim & "</TITLE>")
-                wr.Write(Body)
-                wr.Close()
+                Using wr As New StreamWriter(sFile, False, Encoding.UTF8)
+                    wr.WriteLine("<?xml encoding=""UTF8""?>")
+                    wr.WriteLine("<TITLE>" & Title.Trim & "</TITLE>")
+                    wr.Write(Body)
+                End Using
 
                 sRtnFile = sFile
 
@@ -756,13 +756,13 @@ Public Class Note
                     Loop While bContinue = True
                 ElseIf File.Exists(sPath & NoteFileName) Then
 
-                    Dim cSR As New StreamReader(sPath & NoteFileName, System.Text.Encoding.UTF8)
-                    sSource = cSR.ReadLine
-                    If sSource.StartsWith("<?xml encoding") Then
+                    Using cSR As New StreamReader(sPath & NoteFileName, System.Text.Encoding.UTF8)
                         sSource = cSR.ReadLine
-                    End If
-                    sSource = cSR.ReadToEnd
-                    cSR.Close()
+                        If sSource IsNot Nothing AndAlso sSource.StartsWith("<?xml encoding") Then
+                            sSource = cSR.ReadLine
+                        End If
+                        sSource = cSR.ReadToEnd
+                    End Using
                     Dim iIndex2 As Integer = sSource.LastIndexOf(""">Page")
                     If iIndex2 > -1 Then
                         iIndex2 = sSource.LastIndexOf("<br><br>")
