@@ -276,83 +276,89 @@ Public Class OutlookFolderControl
             LogFile.WriteDebugLog("cleared nodes")
 
             For Each fld As Outlook.MAPIFolder In olFolder.Folders
-                LogFile.WriteDebugLog("top of for loop")
+                Try
+                    LogFile.WriteDebugLog("top of for loop")
 
-                Dim skip As Boolean = False
+                    Dim skip As Boolean = False
 
-                ' Folders of other item types are left out, together with all their
-                ' subfolders.
-                If fld.DefaultItemType = OutlookItemType Then
-                    LogFile.WriteDebugLog("is outlookitemtype")
+                    ' Folders of other item types are left out, together with all their
+                    ' subfolders.
+                    If fld.DefaultItemType = OutlookItemType Then
+                        LogFile.WriteDebugLog("is outlookitemtype")
 
-                    Dim tn As New TreeNode(fld.Name)
+                        Dim tn As New TreeNode(fld.Name)
 
-                    ' Icon indexes point into imgOutlook. Index 0 is a plain folder and 1 to 5
-                    ' are the item types.
-                    Select Case fld.DefaultItemType
-                        Case Outlook.OlItemType.olMailItem
-                            tn.ImageIndex = 1
-                            tn.SelectedImageIndex = 1
-                        Case Outlook.OlItemType.olAppointmentItem
-                            tn.ImageIndex = 2
-                            tn.SelectedImageIndex = 2
-                        Case Outlook.OlItemType.olContactItem
-                            tn.ImageIndex = 3
-                            tn.SelectedImageIndex = 3
-                        Case Outlook.OlItemType.olTaskItem
-                            tn.ImageIndex = 4
-                            tn.SelectedImageIndex = 4
-                        Case Outlook.OlItemType.olNoteItem
-                            tn.ImageIndex = 5
-                            tn.SelectedImageIndex = 5
-                        Case Else
-                            ' A matching folder of an unlisted type is shown only if it has
-                            ' subfolders to browse into.
+                        ' Icon indexes point into imgOutlook. Index 0 is a plain folder and 1 to 5
+                        ' are the item types.
+                        Select Case fld.DefaultItemType
+                            Case Outlook.OlItemType.olMailItem
+                                tn.ImageIndex = 1
+                                tn.SelectedImageIndex = 1
+                            Case Outlook.OlItemType.olAppointmentItem
+                                tn.ImageIndex = 2
+                                tn.SelectedImageIndex = 2
+                            Case Outlook.OlItemType.olContactItem
+                                tn.ImageIndex = 3
+                                tn.SelectedImageIndex = 3
+                            Case Outlook.OlItemType.olTaskItem
+                                tn.ImageIndex = 4
+                                tn.SelectedImageIndex = 4
+                            Case Outlook.OlItemType.olNoteItem
+                                tn.ImageIndex = 5
+                                tn.SelectedImageIndex = 5
+                            Case Else
+                                ' A matching folder of an unlisted type is shown only if it has
+                                ' subfolders to browse into.
+                                If CType(fld.Folders, Outlook._Folders).Count > 0 Then
+                                    tn.ImageIndex = 0
+                                    tn.SelectedImageIndex = 0
+                                Else
+                                    skip = True
+                                End If
+                        End Select
+
+                        If Not skip Then
+                            LogFile.WriteDebugLog("not skip")
+                            tn.Tag = fld
+
                             If CType(fld.Folders, Outlook._Folders).Count > 0 Then
-                                tn.ImageIndex = 0
-                                tn.SelectedImageIndex = 0
-                            Else
-                                skip = True
+                                LogFile.WriteDebugLog("about to add dummy node")
+                                tn.Nodes.Add("dummy node")
                             End If
-                    End Select
 
-                    If Not skip Then
-                        LogFile.WriteDebugLog("not skip")
-                        tn.Tag = fld
+                            LogFile.WriteDebugLog("about to add node")
+                            e.Node.Nodes.Add(tn)
 
-                        If CType(fld.Folders, Outlook._Folders).Count > 0 Then
-                            LogFile.WriteDebugLog("about to add dummy node")
-                            tn.Nodes.Add("dummy node")
-                        End If
+                            LogFile.WriteDebugLog("ab out to select recs")
 
-                        LogFile.WriteDebugLog("about to add node")
-                        e.Node.Nodes.Add(tn)
+                            Dim dra() As DataRow = checkedFolderDataSet.Tables(0).Select("storeid = '" & fld.StoreID & "' AND entryid = '" & fld.EntryID & "'")
 
-                        LogFile.WriteDebugLog("ab out to select recs")
+                            Dim checkedNode As Boolean = (dra.GetLength(0) > 0)
+                            LogFile.WriteDebugLog("checkednode = " & checkedNode.ToString)
 
-                        Dim dra() As DataRow = checkedFolderDataSet.Tables(0).Select("storeid = '" & fld.StoreID & "' AND entryid = '" & fld.EntryID & "'")
+                            ' Restores the saved state. AfterCheck ignores it while expanding is
+                            ' set.
+                            If tn.Checked <> checkedNode Then
 
-                        Dim checkedNode As Boolean = (dra.GetLength(0) > 0)
-                        LogFile.WriteDebugLog("checkednode = " & checkedNode.ToString)
+                                tn.Checked = checkedNode
 
-                        ' Restores the saved state. AfterCheck ignores it while expanding is
-                        ' set.
-                        If tn.Checked <> checkedNode Then
-
-                            tn.Checked = checkedNode
+                            End If
+                            LogFile.WriteDebugLog("after endif")
 
                         End If
-                        LogFile.WriteDebugLog("after endif")
 
                     End If
 
-                End If
+                Catch ex As Exception
+                    LogFile.WriteLog("OutlookFolderControl.BeforeExpand", ex.Message)
+                End Try
 
             Next
 
-        Catch
+        Catch ex As Exception
+            LogFile.WriteLog("OutlookFolderControl.BeforeExpand", ex.Message)
         Finally
-            ' Errors while filling the node are swallowed. The flag and cursor are still
+            ' Errors while filling the node are logged. The flag and cursor are still
             ' reset.
             expanding = False
             Cursor.Current = Cursors.Default
