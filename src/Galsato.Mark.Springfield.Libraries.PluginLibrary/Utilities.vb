@@ -135,6 +135,7 @@ Public Class Utilities
         Try
             Dim iCount As Integer = 0
             Dim ExtensionPeriod As Integer = InFileName.LastIndexOf(".")
+            If ExtensionPeriod < InFileName.LastIndexOfAny(New Char() {Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar}) Then ExtensionPeriod = -1
             ' A name with no period makes Substring throw, and the input is returned unchanged.
             Dim FileNameWithoutExt As String = InFileName.Substring(0, ExtensionPeriod)
             Dim FileExtension As String = InFileName.Substring(ExtensionPeriod + 1)
