@@ -29,15 +29,17 @@ Public Class iTunesDB
             Dim s As System.IO.Stream = iPod.FileSystem.OpenFile(strDBPath, IO.FileAccess.Read)
             ' The copy is named after the source, for example "iTunesDB_copy.zlib".
             strDBName = DestinationPath & "\" & System.IO.Path.GetFileName(strDBPath) & "_copy.zlib"
-            Dim fs As New System.IO.FileStream(strDBName, IO.FileMode.Create)
-            Dim fsout As New zlib.ZOutputStream(fs, zlib.zlibConst.Z_DEFAULT_COMPRESSION)
+            Dim fs As System.IO.FileStream = Nothing
+            Dim fsout As zlib.ZOutputStream = Nothing
             Try
+                fs = New System.IO.FileStream(strDBName, IO.FileMode.Create)
+                fsout = New zlib.ZOutputStream(fs, zlib.zlibConst.Z_DEFAULT_COMPRESSION)
                 CopyStream(s, fsout)
             Finally
                 ' The zlib stream is closed before the file stream so its final compressed
                 ' bytes reach the file before it closes.
-                fsout.Close()
-                fs.Close()
+                If fsout IsNot Nothing Then fsout.Close()
+                If fs IsNot Nothing Then fs.Close()
                 s.Close()
             End Try
 
@@ -299,9 +301,14 @@ Public Class iTunesDB
                 ' overwriting any earlier copy.
                 Dim s As System.IO.Stream = iPod.FileSystem.OpenFile(strMLDBFilePath, IO.FileAccess.Read)
                 strMLDBCopyPath = System.IO.Path.Combine(Application.UserAppDataPath, System.IO.Path.GetFileName(strMLDBFilePath))
-                Dim fs As New System.IO.FileStream(strMLDBCopyPath, IO.FileMode.Create)
-                CopyStream(s, fs)
-                fs.Close()
+                Dim fs As System.IO.FileStream = Nothing
+                Try
+                    fs = New System.IO.FileStream(strMLDBCopyPath, IO.FileMode.Create)
+                    CopyStream(s, fs)
+                Finally
+                    If fs IsNot Nothing Then fs.Close()
+                    s.Close()
+                End Try
                 If System.IO.File.Exists(strMLDBCopyPath) Then
                     Dim strCN As String = "Data Source=" & strMLDBCopyPath & ";Read Only=True;"
                     Using cn As New SQLite.SQLiteConnection(strCN)
