@@ -57,8 +57,9 @@ Public Class AppMain
                 ' The warning keeps appearing until the user ticks its checkbox. DisableiTunesSync
                 ' writes the setting back.
                 If Convert.ToBoolean(appSettings.GetSetting(Application.ProductName, "DisplayiTunesSyncMsg", "true")) Then
-                    Dim dlg As New DisableiTunesSync
-                    dlg.ShowDialog()
+                    Using dlg As New DisableiTunesSync
+                        dlg.ShowDialog()
+                    End Using
                 End If
                 Dim s As Form = New MainForm
 
