@@ -229,12 +229,15 @@ Public Class MessageWindow
                 End If
 
                 workingEdgeGraphics.DrawLine(colorPointer, workingSegmentEnd, workingSegmentStart)
+                colorPointer.Dispose()
             Next
+            workingEdgeGraphics.Dispose()
 
             ' The spinner sits 64 pixels above the outer bottom edge, so it moves when
             ' DisplayCancelButton resizes the form. For a Height of 200, it is drawn at y=136.
             Dim workingDrawLocation As New Point(104, Me.Height - 64)
             e.Graphics.DrawImage(workingEdge, workingDrawLocation)
+            workingEdge.Dispose()
         Catch ex As Exception
 
         End Try
