@@ -81,29 +81,30 @@ Public Class Preferences
                 ' depth leaves objKey as Nothing.
                 objKey = Registry.CurrentUser
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("Software", False)
+                    objKey = OpenChildKey(objKey, "Software")
                 End If
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("Microsoft", False)
+                    objKey = OpenChildKey(objKey, "Microsoft")
                 End If
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("Windows NT", False)
+                    objKey = OpenChildKey(objKey, "Windows NT")
                 End If
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("CurrentVersion", False)
+                    objKey = OpenChildKey(objKey, "CurrentVersion")
                 End If
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("Windows Messaging Subsystem", False)
+                    objKey = OpenChildKey(objKey, "Windows Messaging Subsystem")
                 End If
                 If objKey IsNot Nothing Then
-                    objKey = objKey.OpenSubKey("Profiles", False)
+                    objKey = OpenChildKey(objKey, "Profiles")
                 End If
 
                 If objKey Is Nothing = False Then
 
-                    strProfileKey = objKey.GetValue("DefaultProfile").ToString
+                    strProfileKey = objKey.GetValue("DefaultProfile", "").ToString
                     ' Each subkey name under Profiles is one mail profile name.
                     strProfiles = objKey.GetSubKeyNames
+                    objKey.Close()
                 End If
 
             Catch exc As Exception
@@ -476,6 +477,7 @@ Public Class Preferences
         ' The plugin icon is sized to the image list's ImageSize before it is added.
         Dim objIcon As New Icon(Plugin.PluginIcon, Me.imlPlugins.ImageSize)
         Me.imlPlugins.Images.Add(objIcon)
+        objIcon.Dispose()
         ' The new image is the last one in the list, so its index is Count - 1. For example, the
         ' third icon added gets index 2.
         Dim intImage As Integer = Me.imlPlugins.Images.Count - 1
@@ -494,7 +496,11 @@ Public Class Preferences
 
     Private Sub btnBrowseClickYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseClickYes.Click
         dlgBrowse.Title = textRes.GetString("DLG_BROWSE_CLICKYES")
-        dlgBrowse.InitialDirectory = txtExpressClickYesLocation.Text.Trim
+        Dim strStartDir As String = txtExpressClickYesLocation.Text.Trim
+        If strStartDir.Length > 0 AndAlso Not Directory.Exists(strStartDir) Then
+            strStartDir = Path.GetDirectoryName(strStartDir)
+        End If
+        dlgBrowse.InitialDirectory = strStartDir
         dlgBrowse.FileName = "ClickYes.exe"
         ' Any result other than Cancel takes the chosen file name.
         If dlgBrowse.ShowDialog() <> DialogResult.Cancel Then
@@ -590,6 +596,14 @@ Public Class Preferences
 
         cboOutlookProfile.Enabled = radProfileUse.Checked
     End Sub
+
+    Private Function OpenChildKey(ByVal parent As RegistryKey, ByVal name As String) As RegistryKey
+        Try
+            Return parent.OpenSubKey(name, False)
+        Finally
+            If parent IsNot Registry.CurrentUser Then parent.Close()
+        End Try
+    End Function
 
 
 #End Region 'Method Declarations
