@@ -23,6 +23,7 @@ Public Class SelectPlugin
 
             Dim bm As Icon = New Icon(objBase.PluginIcon, imlPlugins.ImageSize)
             imlPlugins.Images.Add(bm)
+            bm.Dispose()
             ' One image is added per row, so the newest index belongs to this item.
             Dim imageindex As Integer = imlPlugins.Images.Count - 1
 
