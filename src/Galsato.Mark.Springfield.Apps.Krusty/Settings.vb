@@ -27,6 +27,7 @@ Partial Public Class Settings
         Dim lviPlugin As New ListViewItem(Plugin.Caption)
         Dim pluginIcon As New Icon(Plugin.PluginIcon, imlPlugins.ImageSize)
         imlPlugins.Images.Add(pluginIcon)
+        pluginIcon.Dispose()
         ' The new icon is always appended last, so its index is Count - 1.
         lviPlugin.ImageIndex = imlPlugins.Images.Count - 1
         lviPlugin.Tag = Plugin
@@ -49,7 +50,11 @@ Partial Public Class Settings
             pluginSelected = CType(lviSelected.Tag, BasePlugin)
             Me.lblPluginInfo.Text = pluginSelected.Caption & " " & textRes.GetString("TXT_SETTINGS")
             ' The icon is sized to the label height so it fits in the header.
-            Me.lblPluginInfo.Image = New Icon(pluginSelected.PluginIcon, Me.lblPluginInfo.Height, Me.lblPluginInfo.Height).ToBitmap
+            Dim oldImage As Image = Me.lblPluginInfo.Image
+            Using headerIcon As New Icon(pluginSelected.PluginIcon, Me.lblPluginInfo.Height, Me.lblPluginInfo.Height)
+                Me.lblPluginInfo.Image = headerIcon.ToBitmap
+            End Using
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
             'try to create a settings control
             ctlSettings = pluginSelected.GetSettingsControl
@@ -62,7 +67,7 @@ Partial Public Class Settings
                 Me.pnlSettings.Visible = True
             Else
                 'No Settings for this plugin
-                Me.pnlSettings.Controls.Clear()
+                Me.pnlSettings.Visible = False
             End If
         End If
     End Sub
