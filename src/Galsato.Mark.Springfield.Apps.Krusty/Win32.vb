@@ -35,10 +35,10 @@ Public Class Win32
     ''' Overloads differ only in the input structure; pass its size in nInBufferSize: 1 byte here, 2
     ''' for PREVENT_MEDIA_REMOVAL1.
     ''' </summary>
-    <DllImport("kernel32.dll", EntryPoint:="DeviceIoControl", ExactSpelling:=True)> Shared Function DeviceIoControl(ByVal hDevice As IntPtr, ByVal dwIoControlCode As Integer, ByVal lpInBuffer As Win32.PREVENT_MEDIA_REMOVAL, ByVal nInBufferSize As Integer, ByVal lpOutBuffer As IntPtr, ByVal nOutBufferSize As Integer, ByRef lpBytesReturned As Integer, ByVal lpOverlapped As IntPtr) As Boolean
+    <DllImport("kernel32.dll", EntryPoint:="DeviceIoControl", ExactSpelling:=True)> Shared Function DeviceIoControl(ByVal hDevice As IntPtr, ByVal dwIoControlCode As Integer, ByRef lpInBuffer As Win32.PREVENT_MEDIA_REMOVAL, ByVal nInBufferSize As Integer, ByVal lpOutBuffer As IntPtr, ByVal nOutBufferSize As Integer, ByRef lpBytesReturned As Integer, ByVal lpOverlapped As IntPtr) As Boolean
     End Function
 
-    <DllImport("kernel32.dll", EntryPoint:="DeviceIoControl", ExactSpelling:=True)> Shared Function DeviceIoControl(ByVal hDevice As IntPtr, ByVal dwIoControlCode As Integer, ByVal lpInBuffer As Win32.PREVENT_MEDIA_REMOVAL1, ByVal nInBufferSize As Integer, ByVal lpOutBuffer As IntPtr, ByVal nOutBufferSize As Integer, ByRef lpBytesReturned As Integer, ByVal lpOverlapped As IntPtr) As Boolean
+    <DllImport("kernel32.dll", EntryPoint:="DeviceIoControl", ExactSpelling:=True)> Shared Function DeviceIoControl(ByVal hDevice As IntPtr, ByVal dwIoControlCode As Integer, ByRef lpInBuffer As Win32.PREVENT_MEDIA_REMOVAL1, ByVal nInBufferSize As Integer, ByVal lpOutBuffer As IntPtr, ByVal nOutBufferSize As Integer, ByRef lpBytesReturned As Integer, ByVal lpOverlapped As IntPtr) As Boolean
     End Function
 
     Declare Function CloseHandle Lib "kernel32.dll" Alias _
