@@ -63,7 +63,7 @@ Public Class NoteEditor
 
     If Me.txtNote.Text.Length > 0 Then
 
-      If Me.txtName.Text.Length > 0 Then
+      If Me.txtName.Text.Trim.Length > 0 Then
 
         Try
 
@@ -84,10 +84,10 @@ Public Class NoteEditor
             ' The name is trimmed at both ends but the text only at the end, so leading
             ' indentation in the note is kept.
             Note.TransferNoteToiPod(Me.iPodDrive, Me.txtName.Text.Trim, Me.txtNote.Text.TrimEnd, folder)
-          End If
 
-          Me.DialogResult = DialogResult.OK
-          Me.Close()
+            Me.DialogResult = DialogResult.OK
+            Me.Close()
+          End If
 
         Catch ex As Exception
           ' On any failure the error is logged and Close is skipped, so the dialog stays open with
