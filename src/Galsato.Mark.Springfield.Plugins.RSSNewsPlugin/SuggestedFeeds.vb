@@ -49,6 +49,8 @@ Public Class SuggestedFeeds
 				Next
 			Catch ex As Exception
 				LogFile.WriteLog("RSSNewsPlugin.SuggestedFeeds.Init", ex.Message, True, True)
+			Finally
+				stream.Dispose()
 			End Try
 		End If
 	End Sub
