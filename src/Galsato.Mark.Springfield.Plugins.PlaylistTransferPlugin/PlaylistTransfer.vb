@@ -360,6 +360,7 @@ Partial Public Class PlaylistTransfer
                         Dim iPodPlaylistIndex As Integer = ipodPlaylistInfo("index")
                         LogFile.WriteDebugLog("playlist index = " & iPodPlaylistIndex.ToString)
                         Dim iPodPlaylistSongs As DataTable = GetPlaylistSongs(iPodPlaylistIndex)
+                        If iPodPlaylistSongs Is Nothing Then iPodPlaylistSongs = New DataTable
                         LogFile.WriteDebugLog("got playlist songs")
                         For Each songRow As DataRow In iPodPlaylistSongs.Rows
 
