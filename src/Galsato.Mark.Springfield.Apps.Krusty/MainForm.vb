@@ -346,6 +346,7 @@ Partial Public Class MainForm
                 If p.Category = ClickedButton.Text Then
                     Dim ico As Icon = New Icon(p.PluginIcon, imlPlugins.ImageSize)
                     imlPlugins.Images.Add(ico)
+                    ico.Dispose()
                     Dim icoIndex As Integer = imlPlugins.Images.Count - 1
                     Dim li As ListViewItem = New ListViewItem(p.Caption)
                     li.ImageIndex = icoIndex
@@ -500,7 +501,11 @@ Partial Public Class MainForm
             lblPluginInfo.Text = Plugin.Caption
             lnkDescription.Text = Plugin.Information
             lnkDescription.Links.Clear()
-            lblPluginInfo.Image = New Icon(Plugin.PluginIcon, lblPluginInfo.Height, lblPluginInfo.Height).ToBitmap
+            Dim oldImage As Image = lblPluginInfo.Image
+            Using headerIcon As New Icon(Plugin.PluginIcon, lblPluginInfo.Height, lblPluginInfo.Height)
+                lblPluginInfo.Image = headerIcon.ToBitmap
+            End Using
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Plugin.Parent = pnlContent
             Plugin.BringToFront()
             Plugin.Show()
@@ -532,6 +537,7 @@ Partial Public Class MainForm
                 tbtCustom1.Text = Plugin.CustomButton1Text
                 Dim ico As New Icon(Plugin.CustomButton1Icon, imlToolbar.ImageSize.Width, imlToolbar.ImageSize.Height)
                 imlToolbar.Images.Add(ico)
+                ico.Dispose()
                 Dim iNdEx As Integer = imlToolbar.Images.Count - 1
                 tbtCustom1.ImageIndex = iNdEx
                 tbtCustom1.Visible = True
