@@ -143,6 +143,28 @@ Public Class RSSNewsTests
     End Sub
 
     <Fact>
+    Public Sub SynchronizeUnderAnotherCultureKnowsTheStoriesItWrote()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Using ipod As New TestIPod, d As New Dialogs
+                Dim plugin As Object = Open(ipod)
+                Add(plugin, "World", World & "?count=3")
+                plugin.Synchronize()
+                Assert.Equal(3, Directory.GetFiles(NotesDir(ipod, "World")).Length)
+                ' The history matches the story by its date too, so a deleted note is not written again.
+                Dim story As String = Path.Combine(NotesDir(ipod, "World"), "River treaty talks resume in Geneva.txt")
+                File.Delete(story)
+                plugin.Synchronize()
+                Assert.False(File.Exists(story))
+                Assert.Empty(d.Shown)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SynchronizeRemovesNotesOlderThanRetention()
         Using ipod As New TestIPod
             Dim plugin As Object = Open(ipod)

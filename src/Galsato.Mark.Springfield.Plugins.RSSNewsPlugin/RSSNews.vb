@@ -230,9 +230,9 @@ Public Class RSSNews
 								' O''Brien.
 								drs = dsHistory.Tables(0).Select("feedid = " + FeedId.ToString + " AND title = '" + strTitle.Replace("'", "''") + "'")
 							Else
-								' "F" gives the full date and time to the second in the current
-								' culture, inside the # delimiters of a filter date literal.
-								drs = dsHistory.Tables(0).Select("feedid = " + FeedId.ToString + " AND pubdate = #" + dtPubDate.ToString("F") + "# AND title = '" + strTitle.Replace("'", "''") + "'")
+								' "F" gives the full date and time to the second in the invariant
+								' culture, which a filter date literal between # delimiters is read in.
+								drs = dsHistory.Tables(0).Select("feedid = " + FeedId.ToString + " AND pubdate = #" + dtPubDate.ToString("F", Globalization.CultureInfo.InvariantCulture) + "# AND title = '" + strTitle.Replace("'", "''") + "'")
 							End If
 							If drs.Length = 0 Then
 								Dim dr As DataRow
