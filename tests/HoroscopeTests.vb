@@ -97,12 +97,17 @@ Public Class HoroscopeTests
             Call New SettingsDB().SetSetting("Horoscope", "Days", "1")
             plugin.SettingsChanged()
             Signs(plugin).Items(0).Checked = True
-            Call New SettingsDB().SetSetting("Proxy", "ProxyPort", "9")   ' nothing answers there
-            Using d As New Dialogs
-                plugin.Synchronize()
-                Assert.Contains("The horoscope page could not be downloaded." & vbCrLf & "ERROR:", d.Shown.Single())
-            End Using
-            Assert.False(Directory.Exists(Path.Combine(ipod.Root, "Notes", "Horoscopes")))
+            ' Nothing answers on port 9; the other port answers with a page that holds no forecast.
+            Dim moved As Integer = TestWeb.AnswerWith("<div class=""astro-nav"">Overview</div><p>This page has moved.</p>")
+            For Each answer As KeyValuePair(Of String, String) In {New KeyValuePair(Of String, String)("9", "The horoscope page could not be downloaded." & vbCrLf & "ERROR:"),
+                                                                  New KeyValuePair(Of String, String)(moved.ToString, "The horoscope page holds no forecast.")}
+                Call New SettingsDB().SetSetting("Proxy", "ProxyPort", answer.Key)
+                Using d As New Dialogs
+                    plugin.Synchronize()
+                    Assert.Contains(answer.Value, d.Shown.Single())
+                End Using
+                Assert.False(Directory.Exists(Path.Combine(ipod.Root, "Notes", "Horoscopes")))
+            Next
         End Using
     End Sub
 

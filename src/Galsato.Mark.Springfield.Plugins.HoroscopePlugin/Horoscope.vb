@@ -183,10 +183,11 @@ Public Class Horoscope
                             Try
                                 'find beginning of forecast marker
                                 startTag = retValue.IndexOf("class=""astro-tab-body""")
+                                If startTag = -1 Then Throw New Exception(textRes.GetString("ERR_NO_FORECAST"))
                                 ' Step past the end of the opening tag so the forecast text starts
-                                ' after its ">". A missing marker or end tag makes Substring
-                                ' throw, and the inner Catch reports it and continues with the
-                                ' next day.
+                                ' after its ">". A missing marker throws above and a missing end
+                                ' tag makes Substring throw; the inner Catch reports either and
+                                ' continues with the next day.
                                 startTag = retValue.IndexOf(">", startTag + 1)
                                 'find end of forecast marker
                                 endTag = retValue.IndexOf("</div>", startTag + 1)
