@@ -220,6 +220,26 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub DockingAnIPodWithSyncOnDockSyncsIt()
+        Using ipod As New TestIPod, d As New Dialogs
+            Dim list As String = Environment.GetEnvironmentVariable("SHAREPOD_IPODS")
+            File.WriteAllText(list, "")
+            Call New SettingsDB().SetSetting(Application.ProductName, "SyncOnDock", "true")
+            Run(Sub(main)
+                    Dim box As ToolStripComboBox = Member(Of ToolStripComboBox)(main, "tcbiPod")
+                    File.WriteAllText(list, ipod.Root)
+                    Dim until As Date = Date.Now.AddSeconds(10)
+                    Do While box.Items.Count = 0 AndAlso Date.Now < until
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(50)
+                    Loop
+                    Invoke(main, "CheckAutoSync")
+                    Assert.NotEqual("", New SettingsDB().GetSetting(Application.ProductName, "LastSync " & box.Text, ""))
+                End Sub, "FolderFile")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CheckForUpdatesNeedsARegisteredCopy()
         Using ipod As New TestIPod, d As New Dialogs
             Run(Sub(main)

@@ -34,7 +34,7 @@ Partial Public Class MainForm
     Private currentPlugin As Libraries.PluginLibrary.BasePlugin     'the current plugin showing
     Private doiPodDockSync As Boolean = False           'true is doing a sync when an iPod docks
     Private iPodMounted As Boolean = False              'true if iPod is mounted and available to act on
-    Private iPodJustMounted As Boolean = False          'true when app is starting and an iPod is already docked - used to help activate sync on dock
+    Private iPodJustMounted As Boolean = False          'true when app is starting and an iPod is already docked, or while an iPod that was just docked is listed - used to help activate sync on dock
     Private nextAutoSync As Date = Date.MinValue        'the next scheduled auto synchronization
     Private nextAutoSyncEject As Boolean = False        'says if the next auto sync should eject the iPod when it is done
     Private closeXClicked As Boolean = False            'records if the close X was clicked to close
@@ -565,7 +565,9 @@ Partial Public Class MainForm
 #Region "iPod Availability and Selection"
     Private Sub Device_IPodConnected(ByVal iPod As SharePodLib.IPod)
         Me.Invoke(New InvokeDelegate(AddressOf CheckForiPods))
+        iPodJustMounted = True
         Me.Invoke(New InvokeDelegate(AddressOf SetupiPodList))
+        iPodJustMounted = False
     End Sub
 
     Private Sub Device_IPodDisconnected(ByVal args As System.EventArgs)
