@@ -99,8 +99,10 @@ Public Class HoroscopeTests
             Signs(plugin).Items(0).Checked = True
             ' Nothing answers on port 9; the other port answers with a page that holds no forecast.
             Dim moved As Integer = TestWeb.AnswerWith("<div class=""astro-nav"">Overview</div><p>This page has moved.</p>")
-            For Each answer As KeyValuePair(Of String, String) In {New KeyValuePair(Of String, String)("9", "The horoscope page could not be downloaded." & vbCrLf & "ERROR:"),
-                                                                  New KeyValuePair(Of String, String)(moved.ToString, "The horoscope page holds no forecast.")}
+            Dim reports As New Dictionary(Of String, String) From {
+                {"9", "The horoscope page could not be downloaded." & vbCrLf & "ERROR:"},
+                {moved.ToString, "The horoscope page holds no forecast."}}
+            For Each answer As KeyValuePair(Of String, String) In reports
                 Call New SettingsDB().SetSetting("Proxy", "ProxyPort", answer.Key)
                 Using d As New Dialogs
                     plugin.Synchronize()
